@@ -1,0 +1,9 @@
+namespace FennoLia.Messages
+{
+    /// <summary>
+    /// Identification request carries only the header fields.
+    /// </summary>
+    [FdmMessage('I')]
+    public class FdmIdentificationRequest : FdmRequest
+    {}
+}

@@ -1,0 +1,6 @@
+namespace FennoLia.Messages
+{
+    [FdmMessage('O')]
+    public class FdmOverviewStatisticsRequest : FdmRequest
+    {}
+}

@@ -1,0 +1,75 @@
+using System;
+using System.IO;
+using System.IO.Ports;
+
+namespace FennoLia
+{
+    /// <summary>
+    /// Thin SerialPort adapter: 19200 baud, 8N1, no handshake. Every write is also copied into a
+    /// memory buffer that is never cleared.
+    /// </summary>
+    internal class SerialPortWrapper : ISerialPort, IDisposable
+    {
+        private readonly SerialPort _port;
+        private readonly MemoryStream _debugBuffer = new MemoryStream();
+
+        public SerialPortWrapper(string portname)
+        {
+            var port = new SerialPort(portname, 19200, Parity.None, 8, StopBits.One);
+            port.Handshake = Handshake.None;
+            _port = port;
+        }
+
+        public void Open()
+        {
+            _port.Open();
+            // Discards stale bytes left in the input buffer before the first exchange.
+            _port.ReadExisting();
+        }
+
+        public void Close()
+        {
+            _port.Close();
+        }
+
+        public void Write(byte[] buff, int offset, int length)
+        {
+            _port.Write(buff, offset, length);
+            _debugBuffer.Write(buff, offset, length);
+        }
+
+        public void Read(byte[] buff, int offset, int length)
+        {
+            // SerialPort.Read may return fewer bytes than asked; the count is dropped here.
+            _port.Read(buff, offset, length);
+        }
+
+        public int ReadByte()
+        {
+            // Blocks up to ReadTimeout and throws TimeoutException when it expires.
+            return _port.ReadByte();
+        }
+
+        public int ReadTimeout
+        {
+            get
+            {
+                return _port.ReadTimeout;
+            }
+            set
+            {
+                _port.ReadTimeout = value;
+            }
+        }
+
+        public void FlushInput()
+        {
+            _port.ReadExisting();
+        }
+
+        public void Dispose()
+        {
+            _port.Dispose();
+        }
+    }
+}
