@@ -33,8 +33,9 @@ namespace FennoLia
 
         protected virtual void Write(FdmLogLevel logLevel, string text)
         {
-            // Relies on the enum order of FdmLogLevel: lower values are less severe.
-            if (logLevel < LogLevel)
+            // Relies on the enum order of FdmLogLevel: higher values are less severe, so entries
+            // above LogLevel are dropped; the blank separator always passes.
+            if (logLevel > LogLevel && logLevel != FdmLogLevel.LOG_EMPTY)
             {
                 return;
             }

@@ -23,8 +23,9 @@ namespace FennoLia
         public void Open()
         {
             _port.Open();
-            // Discards stale bytes left in the input buffer before the first exchange.
-            _port.ReadExisting();
+            // Discards stale bytes left in the input buffer before the first exchange; guarded
+            // because Mono's ReadExisting blocks until a byte arrives when nothing is waiting.
+            FlushInput();
         }
 
         public void Close()
@@ -64,7 +65,8 @@ namespace FennoLia
 
         public void FlushInput()
         {
-            _port.ReadExisting();
+            if (_port.BytesToRead > 0)
+                _port.ReadExisting();
         }
 
         public void Dispose()
