@@ -131,7 +131,7 @@ Partial Public Class Main
             End If
             MyData.Close()
             Addlines(GetLG(60, False) & Format$(totalcash, "fixed") & " EUR", PrintUser, ljournal)
-            Addlines(GetLG(410, False) & Format$(totalcash, "fixed") & " EUR", PrintUser, ljournal)
+            Addlines(GetLG(410, False) & Format$(lround, "fixed") & " EUR", PrintUser, ljournal)
 
             totalcash = Nothing
             ntickets = 0
@@ -157,7 +157,7 @@ Partial Public Class Main
             MyData.Close()
 
             Addlines(GetLG(65, False) & Format$(totalcash, "fixed") & " EUR", PrintUser, ljournal)
-            Addlines(GetLG(411, False) & Format$(totalcash, "fixed") & " EUR", PrintUser, ljournal)
+            Addlines(GetLG(411, False) & Format$(lround2, "fixed") & " EUR", PrintUser, ljournal)
 
             totalcash = Nothing
             ntickets = 0
@@ -171,7 +171,7 @@ Partial Public Class Main
                     sSQL = "select sum(fldtotal) as fldsum,count(fldorderid) as fldtotalticket from tblorder where  flddatetime >= '" & lto & "' and flddatetime < '" & lfrom & "' "
                     If lUserid > 0 Then sSQL = sSQL & " and flduserid = " & lUserid & " "
                     sSQL = sSQL & " and fldtotal >= 0 "
-                    sSQL = sSQL & " union "
+                    sSQL = sSQL & " union all "
                     sSQL = sSQL & "select sum(fldtotal) as fldsum,count(fldorderid) as fldtotalticket from tblbckorder where  flddatetime >= '" & lto & "' and flddatetime < '" & lfrom & "' "
                     If lUserid > 0 Then sSQL = sSQL & " and flduserid = " & lUserid & " "
                     sSQL = sSQL & " and fldtotal >= 0 "
@@ -199,7 +199,7 @@ Partial Public Class Main
                     sSQL = sSQL & " flddatetime >= '" & lto & "' and flddatetime < '" & lfrom & "' "
                     If lUserid > 0 Then sSQL = sSQL & " and flduserid = " & lUserid & " "
                     sSQL = sSQL & " and fldtotal < 0 "
-                    sSQL = sSQL & " union "
+                    sSQL = sSQL & " union all "
                     sSQL = sSQL & "select sum(fldtotal) as fldsum,count(fldorderid) as fldtotalticket from tblbckorder where "
                     sSQL = sSQL & " flddatetime >= '" & lto & "' and flddatetime < '" & lfrom & "' "
                     If lUserid > 0 Then sSQL = sSQL & " and flduserid = " & lUserid & " "

@@ -25,6 +25,7 @@ Partial Public Class Main
       If Not CheckForExistingInstance() Then
 
          'Welke taal wordt gekozen ?
+         ReDim LG(411, 1)
          SetLG()
          ' lan.txt does not hold the connection string. It holds the path of the file that does.
          Dim fname = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\lan.txt" 'file verborgen achter lan.txt
@@ -117,6 +118,7 @@ blector:
 
 
 
+         ClearSettings()
          Dim conn As MySqlConnection = New MySqlConnection(Connectdata)
          Try
 
@@ -215,7 +217,6 @@ blector:
                   cmdpay.ExecuteNonQuery()
                End If
                Settings(66) = "9"
-               sql = sql + "replace into tblsettings (fldid,fldvalue,fldterminal)values(66,'" + Settings(66) + "','00000000');"
             End If
 
             If Settings(66) = "9" Then 'field qrversion toevoegen
@@ -259,14 +260,12 @@ blector:
                   cmdpay.ExecuteNonQuery()
                End If
                Settings(66) = "14"
-               sql = sql + "replace into tblsettings (fldid,fldvalue,fldterminal)values(66,'" + Settings(66) + "','00000000');"
             End If
 
             If Settings(66) = "14" Then 'toevoegen van de tbljournal
                sql = sql + "CREATE TABLE `tbljournal` (`fldid` int(11) unsigned NOT NULL AUTO_INCREMENT, `flddatetime` timestamp NOT NULL DEFAULT CURRENT_TIMESTAMP, `fldjournal` varchar(4096) DEFAULT NULL, `fldbck` char(1) DEFAULT '0', PRIMARY KEY (`fldid`) ) ENGINE=MyISAM AUTO_INCREMENT=11 DEFAULT CHARSET=latin1 ROW_FORMAT=COMPACT;"
 
                Settings(66) = "15"
-               sql = sql + "replace into tblsettings (fldid,fldvalue,fldterminal)values(66,'" + Settings(66) + "','00000000');"
             End If
 
 
@@ -661,7 +660,7 @@ blector:
                      commkey.StopBits = IO.Ports.StopBits.One
                   Case "2"
                      commkey.StopBits = IO.Ports.StopBits.Two
-                  Case "else"
+                  Case Else
                      commkey.StopBits = IO.Ports.StopBits.OnePointFive
                End Select
 
@@ -736,7 +735,7 @@ blector:
                      commbarcode.StopBits = IO.Ports.StopBits.One
                   Case "2"
                      commbarcode.StopBits = IO.Ports.StopBits.Two
-                  Case "else"
+                  Case Else
                      commbarcode.StopBits = IO.Ports.StopBits.OnePointFive
                End Select
 
@@ -808,7 +807,7 @@ blector:
                      commcustomerDisplay.StopBits = IO.Ports.StopBits.One
                   Case "2"
                      commcustomerDisplay.StopBits = IO.Ports.StopBits.Two
-                  Case "else"
+                  Case Else
                      commcustomerDisplay.StopBits = IO.Ports.StopBits.OnePointFive
                End Select
 

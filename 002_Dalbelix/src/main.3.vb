@@ -335,7 +335,7 @@ Partial Public Class Main
                         & "' and fldtotal >= 0" _
                         & " and fldtraining  = 0" _
                         & " " _
-                        & " UNION " _
+                        & " UNION ALL " _
                         & " " _
                         & "select sum(fldtotal) as fldsum, count(fldorderid) as fldtotalticket" _
                         & " from tblbckorder" _
@@ -368,7 +368,7 @@ Partial Public Class Main
                         & "' and flddatetime < '" & strzdate _
                         & "' and fldtotal < 0" _
                         & " and fldtraining  = 0" _
-                        & "  UNION " _
+                        & "  UNION ALL " _
                         & "select sum(fldtotal) as fldsum, count(fldorderid) as fldtotalticket" _
                         & " from tblbckorder" _
                         & " where flddatetime  >= '" & strdaily _
