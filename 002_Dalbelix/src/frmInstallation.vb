@@ -12,6 +12,7 @@ Public Class frmInstallation
     Friend txtuid As New TextBox
     Friend txtpwd As New TextBox With {.PasswordChar = "*"c}
     Friend WithEvents btSave As New Button With {.Text = "OK", .Size = New Size(100, 30)}
+    Friend lblmessage As New Label With {.Location = New Point(20, 150), .Size = New Size(320, 18)}
 
     Public Sub New()
         Text = GetLG(141, False)
@@ -26,7 +27,7 @@ Public Class frmInstallation
             Controls.Add(fields(i))
         Next
         btSave.Location = New Point(240, 170)
-        Controls.Add(btSave)
+        Controls.AddRange({btSave, lblmessage})
         AcceptButton = btSave
     End Sub
 
@@ -43,12 +44,12 @@ Public Class frmInstallation
                 conn.Open()
             End Using
         Catch ex As Exception
-            MessageBox.Show(GetLG(138, False) & vbCrLf & ex.Message, GetLG(140, False), MessageBoxButtons.OK, MessageBoxIcon.Error)
+            lblmessage.Text = GetLG(138, False)
             Return
         End Try
         Connectdata = ConnectionString
         IO.File.WriteAllText(IO.Path.Combine(My.Application.Info.DirectoryPath, "startup.txt"), Encrypt(Connectdata) & vbCrLf)
-        MessageBox.Show(GetLG(139, False), GetLG(140, False), MessageBoxButtons.OK, MessageBoxIcon.Information)
+        lblmessage.Text = GetLG(139, False)
         DialogResult = DialogResult.OK
     End Sub
 End Class
