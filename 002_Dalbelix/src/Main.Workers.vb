@@ -53,6 +53,19 @@ Partial Public Class Main
         Me.Close()
     End Sub
 
+    Private Sub btFinancieel_Click(sender As Object, e As EventArgs) Handles btFinancieel.Click
+        Using f As New frmWalletAll
+            f.ShowDialog(Me)
+        End Using
+    End Sub
+
+    ''' <summary>The logged-in cashier counts the drawer of the open period; a new count each time.</summary>
+    Private Sub btx_Click(sender As Object, e As EventArgs) Handles btx.Click
+        Using f As New Wallet_check
+            f.ShowDialog(Me)
+        End Using
+    End Sub
+
     Private Sub btResetError_Click(sender As Object, e As EventArgs) Handles btResetError.Click
         lsterror.Items.Clear()
         lblerror.Text = ""

@@ -20,6 +20,17 @@ Public Class frmWalletAll
     ''' </summary>
     Dim loading As Boolean = True
 
+    ''' <summary>Clears the grids and the totals before a new list of Zs.</summary>
+    Private Sub Reset()
+        vsrealpay.Rows.Count = 1
+        vsticketpay.Rows.Count = 1
+        total = 0
+        real = 0
+        txtTotal.Text = ""
+        txtpayed.Text = ""
+        txtdifference.Text = ""
+    End Sub
+
     Private Sub frmWalletAll_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
 
     End Sub
@@ -28,7 +39,7 @@ Public Class frmWalletAll
         Me.Cursor = Windows.Forms.Cursors.WaitCursor
         Dim Connection As New MySqlConnection(Connectdata)
         Try
-            ' Reset comes before the list is rebuilt.
+            ' The form is cleared before the list is rebuilt.
             Reset()
             cbZ.Items.Clear()
             cbZ.Items.Add("X")
@@ -176,8 +187,7 @@ Public Class frmWalletAll
                 vsticketpay.Item(row, "amount") = datareader("amount")
             End While
             datareader.Close()
-            ' Total is set before txtpayed below, so the difference is computed against the new
-            ' turnover.
+            ' Total is set before txtpayed below; the difference is computed again after both.
             txtTotal.Text = Format(total, "fixed")
             If luserid = 0 Then
                 SQL = "SELECT fldpaymethod, '-' as username, " & _
@@ -221,8 +231,10 @@ Public Class frmWalletAll
             End While
             datareader.Close()
             txtpayed.Text = Format(Me.real, "fixed")
+            txtpayed_TextChanged(txtpayed, EventArgs.Empty)
             QueryCmd.CommandText = "select fldusername from tblusers where fldfinancial = 1 and flddeleted = 0;"
             datareader = QueryCmd.ExecuteReader()
+            vsrealpay.Cols("supervisor").ComboList = ""
             While datareader.Read
                 vsrealpay.Cols("supervisor").ComboList = vsrealpay.Cols("supervisor").ComboList + "|" & datareader("fldusername")
             End While
@@ -307,7 +319,9 @@ Public Class frmWalletAll
 
     Private Sub cbZ_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cbZ.SelectedIndexChanged
         If Not loading Then
+            loading = True
             Loadusers()
+            loading = False
             ' Loadusers puts cbusers back on index 0, so a new Z opens on all cashiers.
             Loaddata(Z(cbZ.SelectedIndex), users(cbusers.SelectedIndex))
         End If

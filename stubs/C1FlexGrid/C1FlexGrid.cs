@@ -667,7 +667,9 @@ namespace C1.Win.C1FlexGrid
                 }
                 for (int c = 0; c < Cols.Count; c++)
                 {
-                    _view.Columns[c].Width = Math.Max(2, ColumnWidth(c));
+                    // A column of width 0 is hidden.
+                    _view.Columns[c].Visible = ColumnWidth(c) > 0;
+                    _view.Columns[c].Width = Math.Max(_view.Columns[c].MinimumWidth, ColumnWidth(c));
                     _view.Columns[c].SortMode = DataGridViewColumnSortMode.NotSortable;
                     _view.Columns[c].Frozen = c < Cols.Fixed;
                 }

@@ -95,7 +95,7 @@ Public NotInheritable Class Register
 
     ''' <summary>Starts the register the way the program does: the Main form, loaded.</summary>
     Public Shared Function StartMain() As Dalbelix.Main
-        Dim main As New Dalbelix.Main()
+        Dim main = Dalbelix.My.MyProject.Forms.Main
         main.Show()
         ' Nobody sits at the login the program shows: it is cancelled as soon as it shows modally.
         Dim login = Dalbelix.My.MyProject.Forms.frmlogin
@@ -114,6 +114,23 @@ Public NotInheritable Class Register
     Private Shared Sub CancelLogin(sender As Object, e As EventArgs)
         Dim login = CType(sender, Form)
         If login.Modal Then login.BeginInvoke(New Action(Sub() login.DialogResult = DialogResult.Cancel))
+    End Sub
+
+    ''' <summary>Types text into a grid cell the way a user does, through the grid's own editor.</summary>
+    Public Shared Sub EditCell(grid As C1.Win.C1FlexGrid.C1FlexGrid, row As Integer, col As String, text As String)
+        Dim view = grid.Controls.OfType(Of DataGridView)().First()
+        view.CurrentCell = view(grid.Cols(col).Index, row)
+        If view.BeginEdit(True) Then
+            view.EditingControl.Text = text
+            view.EndEdit()
+        Else
+            ' a ComboList column edits through its drop-down; leaving it commits the choice
+            Dim combo = view.Controls.OfType(Of ComboBox)().Single(Function(c) c.Visible)
+            Assert.Contains(text, combo.Items.Cast(Of Object).Select(Function(i) i.ToString()))
+            combo.Text = text
+            view.Focus()
+            Application.DoEvents()
+        End If
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
