@@ -20,6 +20,7 @@ static class StandIns
             return 2;
         }
         var listener = new TcpListener(IPAddress.Loopback, int.Parse(args[1]));
+        listener.Server.SetSocketOption(SocketOptionLevel.Socket, SocketOptionName.ReuseAddress, true);
         listener.Start();
         Console.WriteLine(args[0] + " stand-in on 127.0.0.1:" + args[1]);
         while (true)
