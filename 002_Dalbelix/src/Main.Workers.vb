@@ -53,6 +53,13 @@ Partial Public Class Main
         Me.Close()
     End Sub
 
+    ''' <summary>The register; Abort (a parked sale) leads back to the login.</summary>
+    Private Sub btCashRegister_Click(sender As Object, e As EventArgs) Handles btCashRegister.Click
+        Using f As New frmsales
+            If f.ShowDialog(Me) = DialogResult.Abort Then LogoutUser()
+        End Using
+    End Sub
+
     Private Sub btFinancieel_Click(sender As Object, e As EventArgs) Handles btFinancieel.Click
         Using f As New frmWalletAll
             f.ShowDialog(Me)
@@ -76,13 +83,14 @@ Partial Public Class Main
     Friend Sub LoginUser(userid As Long)
         Using conn As New MySqlConnection(Connectdata)
             conn.Open()
-            Dim cmd As New MySqlCommand("select fldusername, fldlg from tblusers where flduserid = ?userid and flddeleted = '0'", conn)
+            Dim cmd As New MySqlCommand("select fldusername, fldlg, fldfinancial from tblusers where flduserid = ?userid and flddeleted = '0'", conn)
             cmd.Parameters.AddWithValue("?userid", userid)
             Using dr = cmd.ExecuteReader()
                 If Not dr.Read() Then Return
                 currentuserid = userid
                 currentusername = CStr(dr("fldusername"))
                 cLG = If(CInt(dr("fldlg")) = 1, 1, 0)
+                blnChangePrice = dr("fldfinancial") = "1"
             End Using
         End Using
         lblcurrentuser.Text = currentusername
@@ -131,6 +139,9 @@ Partial Public Class Main
     Public Sub ShowBarcode(data As String)
         currentbarcode = data.Trim(vbCr(0), vbLf(0), " "c)
         lbllastbarcode.Text = GetLG(78, True) & currentbarcode
+        For Each sale In Application.OpenForms.OfType(Of frmsales)()
+            sale.AddBarcode(currentbarcode)
+        Next
     End Sub
 
     ''' <summary>Shows a message in the messages box; safe to call from any thread.</summary>

@@ -293,7 +293,7 @@ Partial Module Module1
 
 End Module
 
-Namespace Library
+Namespace Global.Library
 
     ''' <summary>One user's line of the user report.</summary>
     Public Class UserData

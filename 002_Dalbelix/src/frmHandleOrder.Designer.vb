@@ -111,6 +111,7 @@ Partial Class frmHandleOrder
         Me.Name = "frmHandleOrder"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "Verwerking bestelling"
+        Me.KeyPreview = True
         Me.ResumeLayout(False)
 
     End Sub

@@ -82,6 +82,7 @@ Partial Class frmRecycle
         Me.Name = "frmRecycle"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
         Me.Text = "Corrigeer ticket"
+        Me.KeyPreview = True
         CType(Me.vsRecycle, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
 

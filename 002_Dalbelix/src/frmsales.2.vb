@@ -3,7 +3,7 @@ Imports MySql.Data.MySqlClient
 Partial Public Class frmsales
     Inherits System.Windows.Forms.Form
 
-    Private Sub txtMessage_click(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub txtMessage_click(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btMessage.MouseClick
         Try
             frmMessages.registration = btOverviewTableName.Text
             frmMessages.ShowDialog()
@@ -19,7 +19,7 @@ Partial Public Class frmsales
     Private Sub btspare1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
     End Sub
 
-    Private Sub vsSales_AfterRowColChange(ByVal sender As System.Object, ByVal e As C1.Win.C1FlexGrid.RangeEventArgs)
+    Private Sub vsSales_AfterRowColChange(ByVal sender As System.Object, ByVal e As C1.Win.C1FlexGrid.RangeEventArgs) Handles vsSales.AfterRowColChange
         Try
             If blnChangePrice Then
                 If vsSales.Row > 0 Then
@@ -125,7 +125,7 @@ Partial Public Class frmsales
                 Next
                 ' Row 0 is the header, so data rows start at 1.
                 For r As Integer = 1 To vsSales.Rows.Count - 1
-                    vsRecoverSales.Add(New Library.RecoverSales(Main.currentuserid, New Library.Ticketline(vsSales.Item(r, "fldproductid"), vsSales.Item(r, "fldqty"), vsSales.Item(r, "fldprice"), vsSales.Item(r, "flddescription"), vsSales.Item(r, "fldcomments"), vsSales.Item(r, "fldtva"), vsSales.Item(r, "fldtypeproduct"), 0)))
+                    vsRecoverSales.Add(New Library.RecoverSales(Main.currentuserid, New Library.Ticketline(vsSales.Item(r, "fldproductid"), vsSales.Item(r, "fldqty"), vsSales.Item(r, "fldprice"), vsSales.Item(r, "flddescription"), vsSales.Item(r, "fldcomments"), vsSales.Item(r, "fldtva"), vsSales.Item(r, "fldtypeproduct"), vsSales.Item(r, "sort"))))
                 Next
                 ' Keeps only the header row.
                 vsSales.Rows.Count = 1
@@ -151,7 +151,7 @@ Partial Public Class frmsales
         End Try
     End Sub
 
-    Private Sub vsSales_DoubleClick(sender As Object, e As EventArgs)
+    Private Sub vsSales_DoubleClick(sender As Object, e As EventArgs) Handles vsSales.DoubleClick
         Try
             If vsSales.Row > 0 Then
                 frmSelectOptions.OptionType = frmSelectOptions.SelectOption.sales
@@ -192,6 +192,7 @@ Partial Public Class frmsales
                     vsSales.Item(vsSales.Row, 0) = GEtTypeSign(vsSales.Item(vsSales.Row, "fldtypeproduct"))
 
                     lstsales.Add(New Library.Ticketline(vsSales.Item(vsSales.Row, "fldproductid"), vsSales.Item(vsSales.Row, "fldqty"), vsSales.Item(vsSales.Row, "fldprice"), vsSales.Item(vsSales.Row, "flddescription"), vsSales.Item(vsSales.Row, "fldcomments"), vsSales.Item(vsSales.Row, "fldtva"), vsSales.Item(vsSales.Row, "fldtypeproduct"), 0))
+                    btAccept.Text = lstsales.Count
 
                     Dim qty As Decimal = CDec(vsSales.Item(vsSales.Row, "fldqty"))
                     Dim subtotal As Decimal = qty * newprice
@@ -253,11 +254,11 @@ Partial Public Class frmsales
         End If
     End Sub
 
-    Private Sub btStaff_Click(sender As Object, e As EventArgs)
+    Private Sub btStaff_Click(sender As Object, e As EventArgs) Handles btStaff.Click
         HandleStaff()
     End Sub
 
-    Private Sub btRecycle_Click(sender As Object, e As EventArgs)
+    Private Sub btRecycle_Click(sender As Object, e As EventArgs) Handles btRecycle.Click
         ' Only allowed when the grid holds just its header row, so the reversal is not mixed with
         ' lines already entered.
         If vsSales.Rows.Count = 1 Then

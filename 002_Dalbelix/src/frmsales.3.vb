@@ -4,7 +4,7 @@ Partial Public Class frmsales
     Inherits System.Windows.Forms.Form
 
 
-    Private Sub btDiverse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btDiverse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btDiverse.Click
 
         ' Only works once a miscellaneous product id is set.
         If DiverseProductID > 0 Then
@@ -127,7 +127,7 @@ Partial Public Class frmsales
 
         End If
     End Sub
-    Private Sub btGetBarcode_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btGetBarcode_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btGetBarcode.Click
         Dim objbc As New frmBarcodeSearch
 
         objbc.ShowDialog()
@@ -176,7 +176,7 @@ Partial Public Class frmsales
 
     End Sub
 
-    Private Sub btspare1_MouseDown(sender As System.Object, e As System.Windows.Forms.MouseEventArgs)
+    Private Sub btspare1_MouseDown(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles btspare1.MouseDown
         Try
             Dim ok As Boolean = True
             ' An empty ticket (header row only) is cancelled without asking.

@@ -38,9 +38,13 @@ static class StandIns
         {
             if (args[0] == "printer")
             {
+                // One print job is one connection; jobs are appended whole, one after the other.
+                var job = new MemoryStream();
+                stream.CopyTo(job);
                 Directory.CreateDirectory(args[2]);
-                using (var file = new FileStream(Path.Combine(args[2], "printer-" + args[1] + ".txt"), FileMode.Append, FileAccess.Write, FileShare.ReadWrite))
-                    stream.CopyTo(file);
+                lock (typeof(StandIns))
+                    using (var file = new FileStream(Path.Combine(args[2], "printer-" + args[1] + ".txt"), FileMode.Append, FileAccess.Write))
+                        job.WriteTo(file);
             }
             else if (args[0] == "licence")
             {

@@ -133,10 +133,44 @@ Public NotInheritable Class Register
         End If
     End Sub
 
+    ''' <summary>Answers the next modal dialog of type T when it shows, the way a user would.</summary>
+    Public Shared Sub AnswerDialog(Of T As Form)(answer As Action(Of T))
+        Dim timer As New System.Windows.Forms.Timer With {.Interval = 50}
+        AddHandler timer.Tick, Sub()
+                                   Dim dialog = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible AndAlso f.Modal)
+                                   If dialog Is Nothing Then Return
+                                   timer.Stop()
+                                   answer(dialog)
+                               End Sub
+        timer.Start()
+    End Sub
+
+    ''' <summary>Logs a user in and opens the sales screen as btCashRegister does, without its modal loop.</summary>
+    Public Shared Function OpenSales(main As Dalbelix.Main, userid As Long) As Dalbelix.frmsales
+        main.LoginUser(userid)
+        Dim sales As New Dalbelix.frmsales()
+        sales.Show(main)
+        Application.DoEvents()
+        Return sales
+    End Function
+
+    ''' <summary>Raises a control's event as WinForms does for a user (On... method).</summary>
+    Public Shared Sub Raise(control As Control, method As String, args As EventArgs)
+        GetType(Control).GetMethod(method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(control, {args})
+    End Sub
+
+    ''' <summary>Types text on a form, key by key.</summary>
+    Public Shared Sub Type(form As Form, text As String)
+        For Each c In text
+            Raise(form, "OnKeyPress", New KeyPressEventArgs(c))
+        Next
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         For Each p In processes
             Try
                 p.Kill()
+                p.WaitForExit(3000)
             Catch
             End Try
         Next

@@ -103,7 +103,7 @@ Public Class StartTests
             "insert into tblorderdetail (fldorderid, fldsequence, fldproductid, fldqty, fldprice, fldtva) values (last_insert_id(), 1, 0, 3, 2.50, 21);" &
             "insert into tbldopay (fldregistration, fldpaymethod) values ('direct7', 'Cash');")
         Dim printed = Path.Combine(Register.Folder, "printer-" & Register.PrinterPort & ".txt")
-        Assert.True(Register.WaitFor(Function() File.Exists(printed) AndAlso File.ReadAllText(printed).Contains("BTW-KASTICKET")))
+        Assert.True(Register.WaitFor(Function() File.Exists(printed) AndAlso File.ReadAllText(printed).Contains("BTW-KASTICKET")), String.Join("; ", main.lsterror.Items.Cast(Of Object)))
         Assert.Equal(7.5D, CDec(Register.Query("select fldtotal from tblticket where fldregistration = 'direct7'")))
         Assert.Equal(7.5D, CDec(Register.Query("select fldamount from tblticketpay")))
         Assert.Equal(0L, Register.Query("select count(*) from tblorder"))
