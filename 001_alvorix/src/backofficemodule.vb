@@ -7,6 +7,7 @@ Module backofficemodule
 
     Sub InitDB()
         lstZ.Clear()
+        lstTerminals.Clear()
         If connectdata.Length > 0 Then
             ' Newest Z first, so index 0, which GetZ selects, is the latest report.
             Dim lSQL As String = "select fldz,flddatetime from tblz order by fldz desc;"

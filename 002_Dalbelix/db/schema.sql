@@ -230,7 +230,8 @@ CREATE TABLE `tblprinters` (
 
 CREATE TABLE `tbllocations` (
   `fldlocationid` int(11) NOT NULL DEFAULT 0,
-  `fldlocation`   varchar(64) NOT NULL DEFAULT ''
+  `fldlocation`   varchar(64) NOT NULL DEFAULT '',
+  `fldpicture`    mediumblob NULL COMMENT 'background image of the location'
   -- NO primary key and no AUTO_INCREMENT: v30 adds PRIMARY KEY (fldlocationid); v26 adds fldsync
 ) ENGINE=MyISAM DEFAULT CHARSET=utf8mb4;
 

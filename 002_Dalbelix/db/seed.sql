@@ -1,8 +1,8 @@
 -- What a first start needs: an administrator and a demo user, the pay methods, one printer
 -- (the printer stand-in of ./run pos) and the company lines of the ticket header.
 INSERT INTO tblusers (flduserid, fldusername, fldsocialnumber, fldfinancial, fldfullname, fldpassword, fldkey) VALUES
-  (1, 'admin', '85010112345', '1', 'Administrator', '1234', 'KEY0001'),
-  (2, 'demo', '90020254321', '0', 'Demo', '0000', 'KEY0002');
+  (1, 'admin', '85010112387', '1', 'Administrator', '1234', 'KEY0001'),
+  (2, 'demo', '90020254340', '0', 'Demo', '0000', 'KEY0002');
 INSERT INTO tblpaymethods (fldid, fldpaymethod, fldused) VALUES
   (1, 'Cash', '1'), (2, 'Maestro', '1'), (3, 'Visa', '1'), (4, 'MasterCard', '1');
 INSERT INTO tblprinters (fldprinterid, fldprintername, fldhost, fldport) VALUES
@@ -26,3 +26,4 @@ INSERT INTO tblproducts (fldproductid, flddescription, flddescriptionnl, flddesc
   (6, 'Spaghetti', 'Spaghetti', 'Spaghetti', 2, 1, 12.00, 11.00, 0, 12, 6, 5, 0, ''),
   (7, 'Extra kaas', 'Extra kaas', 'Extra fromage', 2, 0, 0, 0, 1.00, 12, 6, 5, 1, '');
 INSERT INTO tbloption (fldproductid, fldoptionid, fldsalesposition) VALUES (6, 7, 1);
+INSERT INTO tbllocations (fldlocationid, fldlocation) VALUES (1, 'Zaal'), (2, 'Terras');
