@@ -110,9 +110,31 @@ Partial Public Class frmsales
             SetTotal()
             btAccept.Text = lstsales.Count
         End If
+        If Settings(20) = "1" Then ChooseGroup()
         barcodememe = ""
         txtQTY.Text = "1"
         bttablstop.Focus()
+    End Sub
+
+    ''' <summary>The group chooser: a button per sales group; the chosen one fills the product buttons.</summary>
+    Friend Sub ChooseGroup()
+        Using chooser As New Form With {.Text = GetLG(137, True), .StartPosition = FormStartPosition.CenterParent, .ClientSize = New Size(560, 400), .FormBorderStyle = FormBorderStyle.FixedDialog}
+            Dim panel As New FlowLayoutPanel With {.Dock = DockStyle.Fill, .AutoScroll = True}
+            chooser.Controls.Add(panel)
+            Using conn As New MySqlConnection(Connectdata)
+                conn.Open()
+                Dim description = {"flddescriptionnl", "flddescriptionfr"}(If(cLG = 1, 1, 0))
+                Using dr = New MySqlCommand("select fldsalesgroupid, if(" & description & " <> '', " & description & ", fldsalesgroup) as name from tblsalesgroups order by fldposition, fldsalesgroupid", conn).ExecuteReader()
+                    While dr.Read()
+                        Dim group As Long = dr("fldsalesgroupid")
+                        Dim bt As New Button With {.Text = dr("name"), .Size = New Size(170, 60), .DialogResult = DialogResult.OK}
+                        AddHandler bt.Click, Sub() currentgroup = group
+                        panel.Controls.Add(bt)
+                    End While
+                End Using
+            End Using
+            If chooser.ShowDialog(Me) = DialogResult.OK Then LoadProducts()
+        End Using
     End Sub
 
     ''' <summary>The key reader's cancel code parks the sale; a keyboard-wedge scanner's code ends with Enter.</summary>

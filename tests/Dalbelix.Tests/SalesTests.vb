@@ -107,6 +107,17 @@ Public Class SalesTests
     End Sub
 
     <Fact>
+    Public Sub TheGroupChooserOpensWithTheSale()
+        Register.NewDatabase(extraSql:="insert into tblsettings values (20, '1', '00000000');")
+        Dim main = Register.StartMain()
+        Register.AnswerDialog(Of Form)(Sub(f) f.Controls(0).Controls.OfType(Of Button)().Single(Function(b) b.Text = "Keuken").PerformClick())
+        Dim sales = Register.OpenSales(main, 1)
+        Assert.Equal("Spaghetti", sales.p1.Text)
+        sales.Close()
+        Register.StopMain(main)
+    End Sub
+
+    <Fact>
     Public Sub BarcodesFromTheScannerAndTheSerialReader()
         Register.NewDatabase()
         Dim main = Register.StartMain()
