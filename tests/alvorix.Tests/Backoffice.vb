@@ -58,6 +58,15 @@ Public NotInheritable Class Backoffice
         Return main
     End Function
 
+    ''' <summary>Types text into a grid cell the way a user does, through the grid's own editor.</summary>
+    Public Shared Sub EditCell(grid As C1.Win.C1FlexGrid.C1FlexGrid, row As Integer, col As Integer, text As String)
+        Dim view = grid.Controls.OfType(Of DataGridView)().First()
+        view.CurrentCell = view(col, row)
+        Assert.True(view.BeginEdit(True))
+        view.EditingControl.Text = text
+        view.EndEdit()
+    End Sub
+
     ''' <summary>Picks Zs by number in a report form's range combos.</summary>
     Public Shared Sub SelectRange(from As ToolStripComboBox, [to] As ToolStripComboBox, fromZ As Long, toZ As Long)
         from.SelectedItem = from.Items.Cast(Of backofficelibrary.lstItem).First(Function(i) i.GetID = fromZ)

@@ -65,6 +65,54 @@ Public Class BackofficeTests
     End Sub
 
     <Fact>
+    Public Sub MoneyCountSavesTheCountAndShowsTheDifference()
+        Backoffice.NewDatabase()
+        Dim main = Backoffice.Open()
+        main.btMoneyCount.PerformClick()
+        Dim finances = main.MdiChildren.OfType(Of alvorix.frmFinances)().Single()
+        Backoffice.SelectRange(finances.cbfromz, finances.cbtoz, 1, 2)
+        finances.btRun.PerformClick()
+        ' rows 0 and 1 are headers; per method: register, counted, difference
+        Assert.Equal("Cash", finances.vsf(0, 2))
+        Assert.Equal(7D, CDec(finances.vsf(2, 2)))
+        Backoffice.EditCell(finances.vsf, 2, 3, "6.50")
+        Assert.Equal(-0.5D, CDec(finances.vsf(2, 4)))
+        Assert.Equal(System.Drawing.Color.Red, finances.vsf.GetCellStyle(2, 4).BackColor)
+        Assert.Equal(6.5D, CDec(Backoffice.Query("select fldamount from tblfinance where fldz = 1 and flduserid = 1 and fldmethod = 'Cash'")))
+        ' the grand total follows the count; the total row cannot be edited
+        Dim total = finances.vsf.Rows.Count - 1
+        Assert.Equal(6.5D, CDec(finances.vsf(total, 3)))
+        Dim view = finances.vsf.Controls.OfType(Of DataGridView)().First()
+        view.CurrentCell = view(3, total)
+        Assert.False(view.BeginEdit(True))
+        ' reopened, the count is read back
+        finances.btRun.PerformClick()
+        Assert.Equal(6.5D, CDec(finances.vsf(2, 3)))
+        main.Close()
+    End Sub
+
+    <Fact>
+    Public Sub PriceChangeIsSavedWithItsLogAndPreviewShowsTheGrid()
+        Backoffice.NewDatabase()
+        Dim main = Backoffice.Open()
+        main.btchangeprice.PerformClick()
+        Dim prices = main.MdiChildren.OfType(Of alvorix.frmPriceChange)().Single()
+        Dim row = Enumerable.Range(1, prices.vsProducts.Rows.Count - 1).First(Function(r) prices.vsProducts(r, "product").ToString() = "Cola")
+        Assert.IsType(Of backofficelibrary.lstItem)(prices.vsProducts(row, 1))
+        Backoffice.EditCell(prices.vsProducts, row, prices.vsProducts.Cols("price1").Index, "2.80")
+        prices.btSave.PerformClick()
+        Assert.Equal(2.8D, CDec(Backoffice.Query("select fldprice1 from tblproducts where fldproductid = 4")))
+        Assert.Equal(2.2D, CDec(Backoffice.Query("select fldprice1 from tblproducts where fldproductid = 5")))
+        Assert.Contains("2.80", CStr(Backoffice.Query("select fldinfo from tblactions where fldaction = 15 order by fldid desc limit 1")))
+
+        prices.btPrint.PerformClick()
+        Dim preview = Application.OpenForms.OfType(Of backofficelibrary.frmPreview)().Single()
+        Assert.Same(prices.vsProducts.PrintParameters.PrintDocument, preview.C1PrintPreviewControl1.Document)
+        Assert.Equal(39, prices.vsProducts.PrintParameters.PrintDocument.DefaultPageSettings.Margins.Left)
+        main.Close()
+    End Sub
+
+    <Fact>
     Public Sub ZScreenShowsTheRegistersReport()
         Backoffice.NewDatabase()
         Dim main = Backoffice.Open()
