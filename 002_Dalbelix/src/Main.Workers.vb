@@ -60,6 +60,10 @@ Partial Public Class Main
         End Using
     End Sub
 
+    Private Sub btArticles_Click(sender As Object, e As EventArgs) Handles btArticles.Click
+        DoSetupProducts(False)
+    End Sub
+
     Private Sub btFinancieel_Click(sender As Object, e As EventArgs) Handles btFinancieel.Click
         Using f As New frmWalletAll
             f.ShowDialog(Me)

@@ -67,6 +67,18 @@ Public NotInheritable Class Backoffice
         view.EndEdit()
     End Sub
 
+    ''' <summary>Answers the next modal dialog of type T when it shows, the way a user would.</summary>
+    Public Shared Sub AnswerDialog(Of T As Form)(answer As Action(Of T))
+        Dim timer As New System.Windows.Forms.Timer With {.Interval = 50}
+        AddHandler timer.Tick, Sub()
+                                   Dim dialog = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible AndAlso f.Modal)
+                                   If dialog Is Nothing Then Return
+                                   timer.Stop()
+                                   answer(dialog)
+                               End Sub
+        timer.Start()
+    End Sub
+
     ''' <summary>Picks Zs by number in a report form's range combos.</summary>
     Public Shared Sub SelectRange(from As ToolStripComboBox, [to] As ToolStripComboBox, fromZ As Long, toZ As Long)
         from.SelectedItem = from.Items.Cast(Of backofficelibrary.lstItem).First(Function(i) i.GetID = fromZ)

@@ -113,6 +113,23 @@ Public Class BackofficeTests
     End Sub
 
     <Fact>
+    Public Sub ProductsSetupShowsTheProductsOfTheRegister()
+        Backoffice.NewDatabase()
+        Dim main = Backoffice.Open()
+        Dim seen As New List(Of String)
+        Backoffice.AnswerDialog(Of Dalbelix.frmSetupProducts)(Sub(f)
+                                                                  For r = 1 To f.vsProducts.Rows.Count - 1
+                                                                      seen.Add(f.vsProducts(r, "group") & "/" & f.vsProducts(r, "flddescription"))
+                                                                  Next
+                                                                  seen.Add(f.lblPLU.Text & " " & f.cbgroups.Text & " " & f.cbType.Text & " " & f.cbPosition.Text & " " & Format(f.vsprices(1, "price"), "0.00") & " " & f.vsprices(1, "tva") & " " & f.vsProduct(2, "description"))
+                                                                  f.btHome.PerformClick()
+                                                              End Sub)
+        main.btSetupProducts.PerformClick()
+        Assert.Equal({"/DIVERSE", "Dranken/Cola", "Dranken/Koffie", "Keuken/Extra kaas", "Keuken/Spaghetti", "3  Andere  0.00 21 DIVERS"}, seen.ToArray())
+        main.Close()
+    End Sub
+
+    <Fact>
     Public Sub ZScreenShowsTheRegistersReport()
         Backoffice.NewDatabase()
         Dim main = Backoffice.Open()
