@@ -116,35 +116,6 @@ Public NotInheritable Class Register
         If login.Modal Then login.BeginInvoke(New Action(Sub() login.DialogResult = DialogResult.Cancel))
     End Sub
 
-    ''' <summary>Types text into a grid cell the way a user does, through the grid's own editor.</summary>
-    Public Shared Sub EditCell(grid As C1.Win.C1FlexGrid.C1FlexGrid, row As Integer, col As String, text As String)
-        Dim view = grid.Controls.OfType(Of DataGridView)().First()
-        view.CurrentCell = view(grid.Cols(col).Index, row)
-        If view.BeginEdit(True) Then
-            view.EditingControl.Text = text
-            view.EndEdit()
-        Else
-            ' a ComboList column edits through its drop-down; leaving it commits the choice
-            Dim combo = view.Controls.OfType(Of ComboBox)().Single(Function(c) c.Visible)
-            Assert.Contains(text, combo.Items.Cast(Of Object).Select(Function(i) i.ToString()))
-            combo.Text = text
-            view.Focus()
-            Application.DoEvents()
-        End If
-    End Sub
-
-    ''' <summary>Answers the next modal dialog of type T when it shows, the way a user would.</summary>
-    Public Shared Sub AnswerDialog(Of T As Form)(answer As Action(Of T))
-        Dim timer As New System.Windows.Forms.Timer With {.Interval = 50}
-        AddHandler timer.Tick, Sub()
-                                   Dim dialog = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible AndAlso f.Modal)
-                                   If dialog Is Nothing Then Return
-                                   timer.Stop()
-                                   answer(dialog)
-                               End Sub
-        timer.Start()
-    End Sub
-
     ''' <summary>Logs a user in and opens the sales screen as btCashRegister does, without its modal loop.</summary>
     Public Shared Function OpenSales(main As Dalbelix.Main, userid As Long) As Dalbelix.frmsales
         main.LoginUser(userid)

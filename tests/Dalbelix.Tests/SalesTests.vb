@@ -32,7 +32,7 @@ Public Class SalesTests
         Assert.Equal("€ 19.20", sales.lbltotal.Text)
         Assert.Equal("4", sales.btAccept.Text)
 
-        Register.AnswerDialog(Of Dalbelix.frmHandleOrder)(Sub(f) f.btDirect1.PerformClick())
+        AnswerDialog(Of Dalbelix.frmHandleOrder)(Sub(f) f.btDirect1.PerformClick())
         sales.btAccept.PerformClick()
         Assert.Equal(1, sales.vsSales.Rows.Count)
         Assert.True(Register.WaitFor(Function() CLng(Register.Query("select count(*) from tblticket")) = 1))
@@ -51,24 +51,24 @@ Public Class SalesTests
         Dim sales = Register.OpenSales(main, 1)
         sales.p1.PerformClick()
         ' Cancel: back to the sale, nothing booked
-        Register.AnswerDialog(Of Dalbelix.frmHandleOrder)(Sub(f) f.btCancel.PerformClick())
+        AnswerDialog(Of Dalbelix.frmHandleOrder)(Sub(f) f.btCancel.PerformClick())
         sales.btAccept.PerformClick()
         Assert.Equal(2, sales.vsSales.Rows.Count)
         Assert.Equal(0L, Register.Query("select count(*) from tblorder"))
         ' Yes: on the table, no payment
-        Register.AnswerDialog(Of Dalbelix.frmHandleOrder)(Sub(f) f.btTableName.PerformClick())
+        AnswerDialog(Of Dalbelix.frmHandleOrder)(Sub(f) f.btTableName.PerformClick())
         sales.btAccept.PerformClick()
         Assert.Equal(1L, Register.Query("select count(*) from tblorder"))
         Assert.Equal(0L, Register.Query("select count(*) from tbldopay"))
         ' OK with a card
         sales.p2.PerformClick()
-        Register.AnswerDialog(Of Dalbelix.frmHandleOrder)(Sub(f) f.btdirect4.PerformClick())
+        AnswerDialog(Of Dalbelix.frmHandleOrder)(Sub(f) f.btdirect4.PerformClick())
         sales.btAccept.PerformClick()
         Assert.Equal("Visa", Register.Query("select fldpaymethod from tbldopay"))
         Assert.Equal(2.2D, CDec(Register.Query("select fldtotal from tblorder order by fldorderid desc limit 1")))
         ' the key reader's cancel code (Abort) parks the sale
         sales.p1.PerformClick()
-        Register.AnswerDialog(Of Dalbelix.frmHandleOrder)(Sub(f) f.DialogResult = DialogResult.Abort)
+        AnswerDialog(Of Dalbelix.frmHandleOrder)(Sub(f) f.DialogResult = DialogResult.Abort)
         sales.btAccept.PerformClick()
         Assert.Equal(DialogResult.Abort, sales.DialogResult)
         Assert.Equal(1, Dalbelix.lstRecoverSales.Count)
@@ -110,7 +110,7 @@ Public Class SalesTests
     Public Sub TheGroupChooserOpensWithTheSale()
         Register.NewDatabase(extraSql:="insert into tblsettings values (20, '1', '00000000');")
         Dim main = Register.StartMain()
-        Register.AnswerDialog(Of Form)(Sub(f) f.Controls(0).Controls.OfType(Of Button)().Single(Function(b) b.Text = "Keuken").PerformClick())
+        AnswerDialog(Of Form)(Sub(f) f.Controls(0).Controls.OfType(Of Button)().Single(Function(b) b.Text = "Keuken").PerformClick())
         Dim sales = Register.OpenSales(main, 1)
         Assert.Equal("Spaghetti", sales.p1.Text)
         sales.Close()
@@ -137,7 +137,7 @@ Public Class SalesTests
         Dalbelix.DiverseProductID = 3
         Dim sales = Register.OpenSales(main, 1)
         Assert.True(sales.btDiverse.Visible)
-        Register.AnswerDialog(Of Dalbelix.frmDiverse)(Sub(f)
+        AnswerDialog(Of Dalbelix.frmDiverse)(Sub(f)
                                                           f.txtPrice.Text = "4.5"
                                                           f.txtDescription.Text = "taart"
                                                           f.RadioButton8.Checked = True
@@ -149,7 +149,7 @@ Public Class SalesTests
         sales.Button2.PerformClick()
         sales.p1.PerformClick()
         sales.vsSales.Row = 1
-        Register.AnswerDialog(Of Dalbelix.frmSelectOptions)(Sub(f)
+        AnswerDialog(Of Dalbelix.frmSelectOptions)(Sub(f)
                                                                 f.lstoptions.SetItemChecked(0, True)
                                                                 f.btOK.PerformClick()
                                                             End Sub)
@@ -171,7 +171,7 @@ Public Class SalesTests
         Dim main = Register.StartMain()
         Register.Execute("update tblticket set fldtotal = 5")
         Dim sales = Register.OpenSales(main, 1)
-        Register.AnswerDialog(Of Dalbelix.frmRecycle)(Sub(f)
+        AnswerDialog(Of Dalbelix.frmRecycle)(Sub(f)
                                                           f.vsRecycle.Row = 1
                                                           f.btRecycle.PerformClick()
                                                       End Sub)

@@ -58,27 +58,6 @@ Public NotInheritable Class Backoffice
         Return main
     End Function
 
-    ''' <summary>Types text into a grid cell the way a user does, through the grid's own editor.</summary>
-    Public Shared Sub EditCell(grid As C1.Win.C1FlexGrid.C1FlexGrid, row As Integer, col As Integer, text As String)
-        Dim view = grid.Controls.OfType(Of DataGridView)().First()
-        view.CurrentCell = view(col, row)
-        Assert.True(view.BeginEdit(True))
-        view.EditingControl.Text = text
-        view.EndEdit()
-    End Sub
-
-    ''' <summary>Answers the next modal dialog of type T when it shows, the way a user would.</summary>
-    Public Shared Sub AnswerDialog(Of T As Form)(answer As Action(Of T))
-        Dim timer As New System.Windows.Forms.Timer With {.Interval = 50}
-        AddHandler timer.Tick, Sub()
-                                   Dim dialog = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible AndAlso f.Modal)
-                                   If dialog Is Nothing Then Return
-                                   timer.Stop()
-                                   answer(dialog)
-                               End Sub
-        timer.Start()
-    End Sub
-
     ''' <summary>Picks Zs by number in a report form's range combos.</summary>
     Public Shared Sub SelectRange(from As ToolStripComboBox, [to] As ToolStripComboBox, fromZ As Long, toZ As Long)
         from.SelectedItem = from.Items.Cast(Of backofficelibrary.lstItem).First(Function(i) i.GetID = fromZ)

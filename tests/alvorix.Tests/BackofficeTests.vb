@@ -75,7 +75,7 @@ Public Class BackofficeTests
         ' rows 0 and 1 are headers; per method: register, counted, difference
         Assert.Equal("Cash", finances.vsf(0, 2))
         Assert.Equal(7D, CDec(finances.vsf(2, 2)))
-        Backoffice.EditCell(finances.vsf, 2, 3, "6.50")
+        EditCell(finances.vsf, 2, 3, "6.50")
         Assert.Equal(-0.5D, CDec(finances.vsf(2, 4)))
         Assert.Equal(System.Drawing.Color.Red, finances.vsf.GetCellStyle(2, 4).BackColor)
         Assert.Equal(6.5D, CDec(Backoffice.Query("select fldamount from tblfinance where fldz = 1 and flduserid = 1 and fldmethod = 'Cash'")))
@@ -99,7 +99,7 @@ Public Class BackofficeTests
         Dim prices = main.MdiChildren.OfType(Of alvorix.frmPriceChange)().Single()
         Dim row = Enumerable.Range(1, prices.vsProducts.Rows.Count - 1).First(Function(r) prices.vsProducts(r, "product").ToString() = "Cola")
         Assert.IsType(Of backofficelibrary.lstItem)(prices.vsProducts(row, 1))
-        Backoffice.EditCell(prices.vsProducts, row, prices.vsProducts.Cols("price1").Index, "2.80")
+        EditCell(prices.vsProducts, row, prices.vsProducts.Cols("price1").Index, "2.80")
         prices.btSave.PerformClick()
         Assert.Equal(2.8D, CDec(Backoffice.Query("select fldprice1 from tblproducts where fldproductid = 4")))
         Assert.Equal(2.2D, CDec(Backoffice.Query("select fldprice1 from tblproducts where fldproductid = 5")))
@@ -117,7 +117,7 @@ Public Class BackofficeTests
         Backoffice.NewDatabase()
         Dim main = Backoffice.Open()
         Dim seen As New List(Of String)
-        Backoffice.AnswerDialog(Of Dalbelix.frmSetupProducts)(Sub(f)
+        AnswerDialog(Of Dalbelix.frmSetupProducts)(Sub(f)
                                                                   For r = 1 To f.vsProducts.Rows.Count - 1
                                                                       seen.Add(f.vsProducts(r, "group") & "/" & f.vsProducts(r, "flddescription"))
                                                                   Next

@@ -1,0 +1,33 @@
+''' <summary>Drives the forms the way a user does: answers modal dialogs, types into grid cells.</summary>
+Public Module FormDriver
+
+    ''' <summary>Answers the next modal dialog of type T when it shows.</summary>
+    Public Sub AnswerDialog(Of T As Form)(answer As Action(Of T))
+        Dim timer As New System.Windows.Forms.Timer With {.Interval = 50}
+        AddHandler timer.Tick, Sub()
+                                   Dim dialog = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible AndAlso f.Modal)
+                                   If dialog Is Nothing Then Return
+                                   timer.Stop()
+                                   answer(dialog)
+                               End Sub
+        timer.Start()
+    End Sub
+
+    ''' <summary>Types text into a grid cell through the grid's own editor (a ComboList column through its drop-down).</summary>
+    Public Sub EditCell(grid As C1.Win.C1FlexGrid.C1FlexGrid, row As Integer, col As Integer, text As String)
+        Dim view = grid.Controls.OfType(Of DataGridView)().First()
+        view.CurrentCell = view(col, row)
+        If view.BeginEdit(True) Then
+            view.EditingControl.Text = text
+            view.EndEdit()
+        Else
+            ' leaving the drop-down commits the choice
+            Dim combo = view.Controls.OfType(Of ComboBox)().Single(Function(c) c.Visible)
+            Assert.Contains(text, combo.Items.Cast(Of Object).Select(Function(i) i.ToString()))
+            combo.Text = text
+            view.Focus()
+            Application.DoEvents()
+        End If
+    End Sub
+
+End Module
