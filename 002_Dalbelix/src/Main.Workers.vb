@@ -64,6 +64,13 @@ Partial Public Class Main
         DoSetupProducts(False)
     End Sub
 
+    ''' <summary>The settings screen; Abort (the cancel key) leads back to the login.</summary>
+    Private Sub btSetup_Click(sender As Object, e As EventArgs) Handles btSetup.Click
+        Using f As New frmSetup
+            If f.ShowDialog(Me) = DialogResult.Abort Then LogoutUser()
+        End Using
+    End Sub
+
     Private Sub btFinancieel_Click(sender As Object, e As EventArgs) Handles btFinancieel.Click
         Using f As New frmWalletAll
             f.ShowDialog(Me)

@@ -36,6 +36,7 @@ Partial Public Class frmSetup
         Settings(26) = txtVSC.Text
         Settings(27) = txtFDM.Text
         Settings(25) = txtPIN.Text
+        Settings(29) = txtProductionNumber.Text
 
         Settings(30) = CType(IIf(chkAutoZ.Checked, "1", "0"), String)
         Settings(31) = CType(cbAutoZ.Text, String)
@@ -227,6 +228,8 @@ Partial Public Class frmSetup
             sqlstring = sqlstring & ",(" & 70 & ",'" & PrepareForQuery(Settings(70)) & "','00000000',0)"
             sqlstring = sqlstring & ",(" & 77 & ",'" & PrepareForQuery(Settings(77)) & "','00000000',0)"
             sqlstring = sqlstring & ",(" & 76 & ",'" & PrepareForQuery(Settings(76)) & "','00000000',0)"
+            sqlstring = sqlstring & ",(" & 75 & ",'" & PrepareForQuery(Settings(75)) & "','00000000',0)"
+            sqlstring = sqlstring & ",(" & 78 & ",'" & PrepareForQuery(Settings(78)) & "','00000000',0)"
             sqlstring = sqlstring & ",(" & 80 & ",'" & PrepareForQuery(Settings(80)) & "','" & My.Computer.Name & "',0)"
             sqlstring = sqlstring & ",(" & 81 & ",'" & PrepareForQuery(Settings(81)) & "','00000000',0)"
             sqlstring = sqlstring & ",(" & 82 & ",'" & PrepareForQuery(Settings(82)) & "','00000000',0)"

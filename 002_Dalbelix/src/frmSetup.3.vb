@@ -4,7 +4,7 @@ Imports System.Net.Mail
 Partial Public Class frmSetup
     Inherits System.Windows.Forms.Form
 
-    Private Sub btAdditmatSettings_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btAdditmatSettings_Click(sender As System.Object, e As System.EventArgs) Handles btAdditmatSettings.Click
         If MessageBox.Show("Addimat RS232 settings laden?", GetLG(3, True), MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
             ' These presets are list indices, so they only match the intended RS232 values while
             ' the combo items keep their order.
@@ -22,7 +22,7 @@ Partial Public Class frmSetup
         End If
     End Sub
 
-    Private Sub btPushZToPresys_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btPushZToPresys_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btPushZToPresys.Click
         Dim lZ As Long = 0
 
         ' Setting 85 must be "1" before the presys push is offered at all.
@@ -54,11 +54,11 @@ Partial Public Class frmSetup
 
     End Sub
 
-    Private Sub txtlocation5_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtlocation5_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtlocation5.TextChanged
 
     End Sub
 
-    Private Sub txtgroupwaiters_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtgroupwaiters_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtgroupwaiters.DoubleClick
         frmkeyboard.txtresult.Text = txtgroupwaiters.Text
         frmkeyboard.Text = "groep personeel"
         frmkeyboard.ShowDialog()
@@ -70,9 +70,9 @@ Partial Public Class frmSetup
         End If
     End Sub
 
-    Private Sub txtzerokey_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        frmkeyboard.txtresult.Text = Label61.Text
-        frmkeyboard.Text = txtzerokey.Text
+    Private Sub txtzerokey_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtzerokey.DoubleClick
+        frmkeyboard.txtresult.Text = txtzerokey.Text
+        frmkeyboard.Text = Label61.Text
         frmkeyboard.ShowDialog()
         If frmkeyboard.DialogResult = DialogResult.OK Then
             txtzerokey.Text = frmkeyboard.result
@@ -81,7 +81,7 @@ Partial Public Class frmSetup
         End If
     End Sub
 
-    Private Sub rbPrinterOrder_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub rbPrinterOrder_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbPrinterOrder.CheckedChanged
         ValidateTerminals(rbPrinterOrder.Checked)
     End Sub
 
@@ -93,7 +93,7 @@ Partial Public Class frmSetup
         cbGroupOrder.Visible = rbPrinterOrder.Checked
     End Sub
 
-    Private Sub rbPrinterTotal_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub rbPrinterTotal_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbPrinterTotal.CheckedChanged
         ValidateTerminals(Not rbPrinterTotal.Checked)
     End Sub
 
@@ -101,7 +101,7 @@ Partial Public Class frmSetup
         KeyboardInput(Me, "", txtPrinterRedirect.Text)
     End Sub
 
-    Private Sub tbExtra_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tbExtra_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbExtra.Click
 
     End Sub
 

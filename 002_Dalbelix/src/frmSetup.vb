@@ -82,7 +82,7 @@ Partial Public Class frmSetup
         chkaskpriceforzero.Checked = IIf(Settings(19) = "1", True, False)
         '13
         'Direct to maaltijd
-        chkGroupDirect.Checked = IIf(Settings(20), True, False)
+        chkGroupDirect.Checked = IIf(Settings(20) = "1", True, False)
         '14-15
         'cdt1
         txtCDT1.Text = Settings(21)
@@ -327,7 +327,6 @@ Partial Public Class frmSetup
             vsAPI.Rows.Item(row).AllowEditing = Not CBool(dbReader("fldpermanent"))
         End While
         dbReader.Close()
-        vsMessages.Rows.Count = row
 
         ' This stops the normal path before it falls through into the error handler.
         Exit Sub

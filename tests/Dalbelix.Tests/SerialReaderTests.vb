@@ -9,7 +9,7 @@ Public Class SerialReaderTests
     End Sub
 
     Private Shared Function Settings(first As Integer, port As String) As String
-        Dim values = {"1", "9600", port, "8", "1", "none", "False", "False", "geen"}
+        Dim values = {"1", "9600", port, "8", "1", "none", "0", "0", "geen"}
         Return String.Join(",", values.Select(Function(v, i) String.Format("({0}, '{1}', '00000000')", If(i = 0, first, first + i), v)))
     End Function
 
