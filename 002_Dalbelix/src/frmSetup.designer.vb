@@ -2194,7 +2194,7 @@ Partial Class frmSetup
         Me.vsLink.Rows.Count = 4
         Me.vsLink.Location = New System.Drawing.Point(680, 166)
         Me.vsLink.Name = "vsLink"
-        Me.vsLink.Size = New System.Drawing.Size(500, 100)
+        Me.vsLink.Size = New System.Drawing.Size(300, 100)
         Me.vsLink.TabIndex = 236
         '
         'Label69
