@@ -13,6 +13,14 @@ Public Module FormDriver
         timer.Start()
     End Sub
 
+    ''' <summary>Answers the next open or save dialog (Mono's own file dialog form) with path, typed into its file name box.</summary>
+    Public Sub AnswerFileDialog(path As String)
+        AnswerDialog(Of Form)(Sub(f)
+                                  f.Controls.OfType(Of ComboBox)().First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = path
+                                  CType(f.AcceptButton, Button).PerformClick()
+                              End Sub)
+    End Sub
+
     ''' <summary>Types text into a grid cell through the grid's own editor (a ComboList column through its drop-down).</summary>
     Public Sub EditCell(grid As C1.Win.C1FlexGrid.C1FlexGrid, row As Integer, col As Integer, text As String)
         Dim view = grid.Controls.OfType(Of DataGridView)().First()

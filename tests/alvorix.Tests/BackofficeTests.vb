@@ -30,6 +30,24 @@ Public Class BackofficeTests
     End Sub
 
     <Fact>
+    Public Sub OpenButtonReadsAPlainFileAndKeepsItEncrypted()
+        Backoffice.NewDatabase()
+        Dim main = Backoffice.Open()
+        Dim file = Path.Combine(Path.GetTempPath(), "startup-" & Guid.NewGuid().ToString("N") & ".txt")
+        IO.File.WriteAllText(file, Backoffice.ConnectionString)
+        For Each round In {"plain", "encrypted"}
+            alvorix.My.MySettings.Default.connectdata = ""
+            AnswerFileDialog(file)
+            main.btOpen.PerformClick()
+            Assert.Equal(Backoffice.ConnectionString, main.lblconnection.Text)
+            Assert.Equal(Backoffice.ConnectionString, alvorix.My.MySettings.Default.connectdata)
+            ' written back in the register's encryption
+            Assert.Equal(Dalbelix.Encrypt(Backoffice.ConnectionString), IO.File.ReadAllText(file).Trim())
+        Next
+        main.Close()
+    End Sub
+
+    <Fact>
     Public Sub ProductsPaymentsAndVatReportsForAZRange()
         Backoffice.NewDatabase()
         Dim main = Backoffice.Open()
@@ -41,10 +59,23 @@ Public Class BackofficeTests
         Assert.Equal("|Dranken|Cola|2.00|2.50|5.0000", rows(1))
         Assert.Equal(5, products.vsProducts.Rows.Count)
         Assert.Equal(19D, CDec(products.vsProducts(4, "sub")))
-        ' one Z only
+        ' the printed title names both ends of a range, one Z alone
+        products.btPrint.PerformClick()
+        Assert.Equal("Producten ==> 1 : 01/01/2026 20:00:00 <-> 2 : 02/01/2026 20:00:00", products.vsProducts.PrintParameters.Header)
         Backoffice.SelectRange(products.cbfromz, products.cbtoz, 2, 2)
         products.btRun.PerformClick()
         Assert.Equal(12D, CDec(products.vsProducts(products.vsProducts.Rows.Count - 1, "sub")))
+        products.btPrint.PerformClick()
+        Assert.Equal("Producten ==> 2 : 02/01/2026 20:00:00", products.vsProducts.PrintParameters.Header)
+        ' the export as shown, read back
+        Dim xls = Path.Combine(Path.GetTempPath(), "products-" & Guid.NewGuid().ToString("N") & ".xls")
+        AnswerFileDialog(xls)
+        products.btExcel.PerformClick()
+        Using stream = IO.File.OpenRead(xls)
+            Dim sheet = New NPOI.HSSF.UserModel.HSSFWorkbook(stream).GetSheet("book1")
+            Assert.Equal("Spaghetti", sheet.GetRow(1).GetCell(2).StringCellValue)
+            Assert.Equal(products.vsProducts.Rows.Count, sheet.LastRowNum + 1)
+        End Using
 
         Dim payments As New alvorix.frmPayments With {.MdiParent = main}
         payments.Show()
