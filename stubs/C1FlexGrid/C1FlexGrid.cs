@@ -624,7 +624,7 @@ namespace C1.Win.C1FlexGrid
                 e.CellStyle.BackColor = style.BackColor;
             else if (isFixed || Rows[e.RowIndex].IsNode)
                 e.CellStyle.BackColor = SystemColors.Control;
-            if (isFixed) e.CellStyle.Font = new Font(Font, FontStyle.Bold);
+            if (isFixed) e.CellStyle.Font = new Font(e.CellStyle.Font ?? Font, FontStyle.Bold);
         }
 
         private void MoveCursor(int row, int col)
