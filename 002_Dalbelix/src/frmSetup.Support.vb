@@ -10,9 +10,9 @@ Partial Public Class frmSetup
             cb.Items.AddRange(ports)
         Next
         OnDatabase(AddressOf GetCommonSettings)
-        ShowDevice(33, chkcommkeyenabled, cbcommkeyspeed, cbcommkeyport, cbcommkeydatababits, cbcommkeyStopbits, cbCommkeyparity, chkCommkeydtr, chkCommkeyrts, cbcommkeyhandshake, cbcommkeyendchar)
-        ShowDevice(43, chkbarcodeenabled, cbcommbarcodebaudrate, cbcommbarcodeport, cbcommbarcodedatabits, cbcommbarcodestopbits, cbcommbarcodeparity, chkcommbarcodedtr, chkcommbarcoderts, cbcommbarcodehandshake, cbcommbarcodeendchar)
-        ShowDevice(53, chkCommCustomerDisplayEnabled, cbCommCustomerDisplayBaudrate, cbCommCustomerDisplayPort, cbCommCustomerDisplayDatabits, cbCommCustomerDisplayStopBits, cbCommCustomerDisplayParity, chkCommCustomerDisplayDTR, chkCommCustomerDisplayRTS, cbCommCustomerDisplayHandshake, Nothing)
+        For Each first In {33, 43, 53}
+            ShowDevice(first)
+        Next
     End Sub
 
     Private Sub btSaveAll_Click(sender As Object, e As EventArgs) Handles btSaveAll.Click
@@ -41,50 +41,56 @@ Partial Public Class frmSetup
     End Sub
 
     Private Sub SaveLoginDevice(dbconn As MySqlConnection)
-        SaveDevice(dbconn, 33, GetLG(232), chkcommkeyenabled, cbcommkeyspeed, cbcommkeyport, cbcommkeydatababits, cbcommkeyStopbits, cbCommkeyparity, chkCommkeydtr, chkCommkeyrts, cbcommkeyhandshake, cbcommkeyendchar)
+        SaveDevice(dbconn, 33, GetLG(232))
     End Sub
 
     Private Sub SaveBarcodeDevice(dbconn As MySqlConnection)
-        SaveDevice(dbconn, 43, GetLG(233), chkbarcodeenabled, cbcommbarcodebaudrate, cbcommbarcodeport, cbcommbarcodedatabits, cbcommbarcodestopbits, cbcommbarcodeparity, chkcommbarcodedtr, chkcommbarcoderts, cbcommbarcodehandshake, cbcommbarcodeendchar)
+        SaveDevice(dbconn, 43, GetLG(233))
     End Sub
 
     Private Sub SaveCustomerdisplayDevice(dbconn As MySqlConnection)
-        SaveDevice(dbconn, 53, GetLG(236), chkCommCustomerDisplayEnabled, cbCommCustomerDisplayBaudrate, cbCommCustomerDisplayPort, cbCommCustomerDisplayDatabits, cbCommCustomerDisplayStopBits, cbCommCustomerDisplayParity, chkCommCustomerDisplayDTR, chkCommCustomerDisplayRTS, cbCommCustomerDisplayHandshake, Nothing)
+        SaveDevice(dbconn, 53, GetLG(236))
     End Sub
 
     ''' <summary>
-    ''' A serial device from Settings, in the layout Main_Load opens it with: first = active ("1"),
-    ''' +1 baud rate, +2 port, +3 data bits, +4 stop bits, +5 parity, +6 DTR, +7 RTS, +8 handshake,
-    ''' +9 end character (the two readers only).
+    ''' The controls of the serial device whose settings start at first, in the layout Main_Load
+    ''' opens it with: first = active ("1"), +1 baud rate, +2 port, +3 data bits, +4 stop bits,
+    ''' +5 parity, +6 DTR, +7 RTS, +8 handshake, +9 end character (the two readers only).
     ''' </summary>
-    Private Sub ShowDevice(first As Integer, enabled As CheckBox, speed As ComboBox, port As ComboBox, databits As ComboBox, stopbits As ComboBox, parity As ComboBox, dtr As CheckBox, rts As CheckBox, handshake As ComboBox, endchar As ComboBox)
-        enabled.Checked = Settings(first) = "1"
-        speed.Text = Settings(first + 1)
-        port.Text = Settings(first + 2)
-        databits.Text = Settings(first + 3)
-        stopbits.Text = Settings(first + 4)
-        parity.Text = Settings(first + 5)
-        dtr.Checked = Settings(first + 6) = "1"
-        rts.Checked = Settings(first + 7) = "1"
-        handshake.Text = Settings(first + 8)
-        If endchar IsNot Nothing Then endchar.Text = Settings(first + 9)
+    Private Function DeviceControls(first As Integer) As Control()
+        Select Case first
+            Case 33
+                Return {chkcommkeyenabled, cbcommkeyspeed, cbcommkeyport, cbcommkeydatababits, cbcommkeyStopbits, cbCommkeyparity, chkCommkeydtr, chkCommkeyrts, cbcommkeyhandshake, cbcommkeyendchar}
+            Case 43
+                Return {chkbarcodeenabled, cbcommbarcodebaudrate, cbcommbarcodeport, cbcommbarcodedatabits, cbcommbarcodestopbits, cbcommbarcodeparity, chkcommbarcodedtr, chkcommbarcoderts, cbcommbarcodehandshake, cbcommbarcodeendchar}
+            Case Else
+                Return {chkCommCustomerDisplayEnabled, cbCommCustomerDisplayBaudrate, cbCommCustomerDisplayPort, cbCommCustomerDisplayDatabits, cbCommCustomerDisplayStopBits, cbCommCustomerDisplayParity, chkCommCustomerDisplayDTR, chkCommCustomerDisplayRTS, cbCommCustomerDisplayHandshake}
+        End Select
+    End Function
+
+    ''' <summary>A serial device from Settings: check boxes are on for "1", the others show the text.</summary>
+    Private Sub ShowDevice(first As Integer)
+        Dim fields = DeviceControls(first)
+        For i = 0 To fields.Length - 1
+            If TypeOf fields(i) Is CheckBox Then
+                CType(fields(i), CheckBox).Checked = Settings(first + i) = "1"
+            Else
+                fields(i).Text = Settings(first + i)
+            End If
+        Next
     End Sub
 
     ''' <summary>The device tab back into Settings (same layout as ShowDevice), with its log.</summary>
-    Private Sub SaveDevice(dbconn As MySqlConnection, first As Integer, title As String, enabled As CheckBox, speed As ComboBox, port As ComboBox, databits As ComboBox, stopbits As ComboBox, parity As ComboBox, dtr As CheckBox, rts As CheckBox, handshake As ComboBox, endchar As ComboBox)
-        Settings(first) = If(enabled.Checked, "1", "0")
-        Settings(first + 1) = speed.Text
-        Settings(first + 2) = port.Text
-        Settings(first + 3) = databits.Text
-        Settings(first + 4) = stopbits.Text
-        Settings(first + 5) = parity.Text
-        Settings(first + 6) = If(dtr.Checked, "1", "0")
-        Settings(first + 7) = If(rts.Checked, "1", "0")
-        Settings(first + 8) = handshake.Text
-        If endchar IsNot Nothing Then Settings(first + 9) = endchar.Text
+    Private Sub SaveDevice(dbconn As MySqlConnection, first As Integer, title As String)
+        Dim fields = DeviceControls(first)
         Dim log As String = EJL("START BEWAREN " & UCase(title), 1)
-        For i = first To first + If(endchar Is Nothing, 8, 9)
-            log &= EJL(i & " : " & Settings(i), 2)
+        For i = 0 To fields.Length - 1
+            If TypeOf fields(i) Is CheckBox Then
+                Settings(first + i) = If(CType(fields(i), CheckBox).Checked, "1", "0")
+            Else
+                Settings(first + i) = fields(i).Text
+            End If
+            log &= EJL(first + i & " : " & Settings(first + i), 2)
         Next
         SaveConfigLog(dbconn, log & EJL("EINDE BEWAREN " & UCase(title), 1))
     End Sub
