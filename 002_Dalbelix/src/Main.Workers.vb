@@ -373,12 +373,12 @@ Partial Public Class Main
                 "delete from tblorder where fldregistration = ?reg;" &
                 "delete from tbldopay where id = ?request;"
             p.ExecuteNonQuery()
-            PrintTicket(conn, ticketid, userid)
+            PrintTicket(conn, ticketid, userid, training)
         Next
     End Sub
 
     ''' <summary>The VAT ticket: lines, total, payment, VAT per rate and, with an FDM, its signature.</summary>
-    Private Sub PrintTicket(conn As MySqlConnection, ticketid As Long, userid As Long)
+    Private Sub PrintTicket(conn As MySqlConnection, ticketid As Long, userid As Long, training As String)
         Dim journal = ""
         Dim text = prnHeader(conn, journal, False, 40, GetLG(40, False), True, False) & Chr(27) & "a" & Chr(48)
         Dim lines = ""
@@ -415,7 +415,7 @@ Partial Public Class Main
             Dim vatBase As Func(Of Integer, Single) = Function(i) If(i < rates.Count, vat(rates(i)) / (1 + rates(i) / 100.0), 0)
             SyncLock bl
                 If Not bl.IsOpen Then bl.Open(Settings(24))
-                Dim result = bl.HashAndSign(Format(Now, "yyyyMMdd"), Format(Now, "HHmmss"), CStr(userid), Strings.Left("BCYS001" & Settings(80), 14), ticketid, "NS",
+                Dim result = bl.HashAndSign(Format(Now, "yyyyMMdd"), Format(Now, "HHmmss"), CStr(userid), Strings.Left("BCYS001" & Settings(80), 14), ticketid, If(training = "1", "T", "N") & If(total < 0, "R", "S"),
                     total, vatRate(0), vatBase(0), vatRate(1), vatBase(1), vatRate(2), vatBase(2), vatRate(3), vatBase(3), hash_generator(lines).ToUpper())
                 If result <= FennoLia.FdmResultCode.RC_WARNING Then
                     Addlines(GetLG(46, False) & bl.VscEventTicketCounter & "/" & bl.VscTotalTicketCounter & " " & bl.VscEventLabel, lines, journal)

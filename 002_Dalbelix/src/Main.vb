@@ -84,7 +84,7 @@ Partial Public Class Main
     Dim webmodule As System.Threading.Thread
     Dim keylog As System.Threading.Thread
     Dim blnInitiated As Boolean = False
-    Dim currentcode As String = ""
+    Friend currentcode As String = ""
     Dim currentbarcode As String = ""
 
     Dim lastStatus As Byte = &HFE

@@ -89,7 +89,7 @@ Partial Class frmSetupProducts
         If vsProducts.Rows.Count > 1 Then GetProduct(vsProducts(1, "fldproductid"))
     End Sub
 
-    ''' <summary>Shows one product: descriptions, prices and VAT, group, type, position, printers, options and menu.</summary>
+    ''' <summary>Shows one product: descriptions, prices and VAT, group, type, position, printers and options.</summary>
     Private Sub GetProduct(productid As Long)
         blngetproduct = True
         currentproduct = productid
@@ -121,6 +121,8 @@ Partial Class frmSetupProducts
                     chkOptiondirect.Checked = dr("fldoptiondirect") = 1
                     txtbarcode.Text = dr("fldbarcode")
                     txtsort.Text = dr("fldsort")
+                    cbPrinter1.SelectedIndex = Math.Max(0, cbPrinter1.FindString(dr("fldprn1") & " "))
+                    cbPrinter2.SelectedIndex = Math.Max(0, cbPrinter2.FindString(dr("fldprn2") & " "))
                 End If
             End Using
             vsoptions.Rows.Count = 1

@@ -24,6 +24,7 @@ Public Class frmlogin
         lblmessage.Text = GetLG(372, False)
         AcceptButton = btOK
         CancelButton = btCancel
+        KeyPreview = True
         Controls.AddRange({lblmessage, txtcode, btOK, btCancel, btProcess1, btProcess2, btProcess3})
     End Sub
 
@@ -34,7 +35,14 @@ Public Class frmlogin
         txtcode.Focus()
     End Sub
 
+    ''' <summary>A keyboard-wedge key reader's code goes to Main as at the main window; the keys still reach txtcode.</summary>
+    Private Sub frmlogin_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Me.KeyPress
+        My.Forms.Main.Main_KeyPress(Me, e)
+        e.Handled = False
+    End Sub
+
     Private Sub btOK_Click(sender As Object, e As EventArgs) Handles btOK.Click
+        My.Forms.Main.currentcode = ""
         Using conn As New MySql.Data.MySqlClient.MySqlConnection(Connectdata)
             conn.Open()
             Dim cmd As New MySql.Data.MySqlClient.MySqlCommand("select flduserid from tblusers where fldpassword = ?code and fldpassword <> '' and flddeleted = '0'", conn)

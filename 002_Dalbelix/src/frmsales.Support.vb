@@ -117,7 +117,7 @@ Partial Public Class frmsales
     End Sub
 
     ''' <summary>The group chooser: a button per sales group; the chosen one fills the product buttons.</summary>
-    Friend Sub ChooseGroup()
+    Friend Sub ChooseGroup() Handles btGroups.Click
         Using chooser As New Form With {.Text = GetLG(137, True), .StartPosition = FormStartPosition.CenterParent, .ClientSize = New Size(560, 400), .FormBorderStyle = FormBorderStyle.FixedDialog}
             Dim panel As New FlowLayoutPanel With {.Dock = DockStyle.Fill, .AutoScroll = True}
             chooser.Controls.Add(panel)
@@ -149,6 +149,13 @@ Partial Public Class frmsales
             barcodememe = barcodememe & e.KeyChar
         End If
     End Sub
+
+    ''' <summary>A scanner's Enter ends its code whichever control has the focus; it clicks no button.</summary>
+    Protected Overrides Function ProcessDialogKey(keyData As Keys) As Boolean
+        If keyData <> Keys.Enter Then Return MyBase.ProcessDialogKey(keyData)
+        frmsales_KeyPress(Me, New KeyPressEventArgs(ControlChars.Cr))
+        Return True
+    End Function
 
     ''' <summary>Adds the product of a barcode (scanner or serial reader) to the sale.</summary>
     Friend Sub AddBarcode(barcode As String)

@@ -387,6 +387,7 @@ namespace FennoLia
             }
             catch
             {
+                _channel = null;
                 IsOpen = false;
                 _log.Error("Open failed");
                 return FdmResultCode.RC_E_COMM_ERROR;
@@ -824,7 +825,7 @@ namespace FennoLia
             // characters, which fits the fixed 256-character field exactly.
             if (EJData.Length > 128)
             {
-                _log.Error("EJ Data length > 138");
+                _log.Error("EJ Data length > 128");
                 return FdmResultCode.RC_E_ILLEGAL_PARAMETER;
             }
 

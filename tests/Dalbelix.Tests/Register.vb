@@ -137,6 +137,22 @@ Public NotInheritable Class Register
         Next
     End Sub
 
+    ''' <summary>
+    ''' Types text on a control as the message loop delivers a keyboard's keys to it: Enter as a key
+    ''' down (a dialog key), the rest as characters (the form's KeyPreview, then the control).
+    ''' </summary>
+    Public Shared Sub TypeKeys(control As Control, text As String)
+        Dim wndProc = GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        For Each c In text
+            If c = vbCr Then
+                control.PreProcessMessage(Message.Create(control.Handle, &H100, New IntPtr(Keys.Enter), IntPtr.Zero))
+            Else
+                Dim m = Message.Create(control.Handle, &H102, New IntPtr(AscW(c)), IntPtr.Zero)
+                If Not control.PreProcessMessage(m) Then wndProc.Invoke(control, {m})
+            End If
+        Next
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         For Each p In processes
             Try

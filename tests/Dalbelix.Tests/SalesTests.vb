@@ -122,7 +122,9 @@ Public Class SalesTests
         Register.NewDatabase()
         Dim main = Register.StartMain()
         Dim sales = Register.OpenSales(main, 1)
-        Register.Type(sales, "5449000000996" & vbCr)
+        ' a scanner types on whichever control has the focus: its Enter clicks no button
+        sales.p2.Focus()
+        Register.TypeKeys(sales.p2, "5449000000996" & vbCr)
         main.ShowBarcode("5449000000996" & vbCr)
         Assert.Equal({"D 2 Cola 5.00"}, Rows(sales))
         Assert.Equal(Dalbelix.GetLG(78, True) & "5449000000996", main.lbllastbarcode.Text)
@@ -180,6 +182,10 @@ Public Class SalesTests
         Assert.False(sales.btDeleteBasket.Enabled)
         Assert.True(Register.WaitFor(Function() CLng(Register.Query("select count(*) from tblticket where fldtotal = -5")) = 1))
         Assert.Equal(-5D, CDec(Register.Query("select fldamount from tblticketpay where fldamount < 0")))
+        ' the FDM signs it as a refund
+        Dim printed = Path.Combine(Register.Folder, "printer-" & Register.PrinterPort & ".txt")
+        Dim label = Text.RegularExpressions.Regex.Escape(Dalbelix.GetLG(46, False)) & "\d+/\d+ NR\r\n"
+        Assert.True(Register.WaitFor(Function() File.Exists(printed) AndAlso Text.RegularExpressions.Regex.IsMatch(File.ReadAllText(printed), label)), String.Join("; ", main.lsterror.Items.Cast(Of Object)))
         sales.Close()
         Register.StopMain(main)
     End Sub

@@ -67,7 +67,8 @@ Public Class StartTests
         login.txtcode.Text = "9999"
         login.btOK.PerformClick()
         Assert.Equal(Dalbelix.GetLG(382, False), login.lblmessage.Text)
-        login.txtcode.Text = "1234"
+        ' typed by hand: the keys reach the box with the key reader on
+        Register.TypeKeys(login.txtcode, "1234")
         login.btOK.PerformClick()
         Assert.Equal(1L, login.userid)
         login.Hide()
@@ -92,6 +93,11 @@ Public Class StartTests
             main.Main_KeyPress(main, New KeyPressEventArgs(c))
         Next
         Assert.Equal(1L, main.currentuserid)
+        ' and while the login dialog is up, typed into its pass-code box
+        main.btlogin.PerformClick()
+        login.Show()
+        Register.TypeKeys(login.txtcode, "KEY0002=")
+        Assert.Equal(2L, main.currentuserid)
         Register.StopMain(main)
     End Sub
 
