@@ -307,4 +307,8 @@ Public Class frmFinances
     Private Sub btExcel_Click(sender As Object, e As EventArgs) Handles btExcel.Click
         SaveExcel(vsf, GetTitle, "book1")
     End Sub
+
+    Private Sub btExit_Click(sender As Object, e As EventArgs) Handles btExit.Click
+        Me.Close()
+    End Sub
 End Class

@@ -113,6 +113,7 @@ Public Class frmUsers
                 cmd.CommandText = "update tblusers set fldusername = ?name, fldsocialnumber = ?social, fldfullname = ?fullname, fldlg = ?lg, fldpassword = ?code where flduserid = ?id"
             End If
             cmd.ExecuteNonQuery()
+            If currentid = 0 Then currentid = cmd.LastInsertedId
         End Using
         lblmessage.Text = "OK"
         LoadUsers()

@@ -205,8 +205,11 @@ Public Class BackofficeTests
         users.btSave.PerformClick()
         Assert.Equal(Dalbelix.GetLG(373, True), users.lblmessage.Text)
         users.txtsocial.Text = "85.01.01-123.87"
+        users.btSave.PerformClick()
+        ' a second OK updates the user just added
         users.txtcode.Text = "5555"
         users.btSave.PerformClick()
+        Assert.Equal(1L, Backoffice.Query("select count(*) from tblusers where fldusername = 'anna'"))
         Assert.Equal("5555", Backoffice.Query("select fldpassword from tblusers where fldusername = 'anna'"))
         users.lstusers.SelectedIndex = 0
         users.btDelete.PerformClick()
