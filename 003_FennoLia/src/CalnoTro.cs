@@ -835,11 +835,17 @@ namespace FennoLia
                 return FdmResultCode.RC_E_ILLEGAL_PARAMETER;
             }
 
+            // Depends on CcFirmwareVersion, which only GetIdentity sets, so GetIdentity must
+            // succeed before this call.
+            if (CcFirmwareVersion == null)
+            {
+                _log.Error("Firmware version unknown");
+                return FdmResultCode.RC_E_FAILURE;
+            }
+
             // Length is counted on the raw input, not on the encoded string. GetEJLength then
             // scales it by firmware version.
             string newEJData = FormatEJData(EJData);
-            // Depends on CcFirmwareVersion, which only GetIdentity sets, so GetIdentity must
-            // succeed before this call.
             int newEJLength = GetEJLength(EJData.Length);
 
             FdmElectronicJournalResponse response;

@@ -7,6 +7,7 @@ namespace FennoLia
     {
         public enum PROPID
         {
+            description = 1,
             version = 2,
             error1 = 3,
             error2 = 4,
@@ -35,6 +36,7 @@ namespace FennoLia
             errormessages = 38,
             dumpsport3 = 39,
             overviewstatisticsdata = 40,
+            transactiondatainternalmemorydata = 41,
             loggederrormessagesdata = 42,
             loggeddumpstoport3 = 43,
             ejdata = 44,

@@ -37,10 +37,23 @@ namespace FennoLia
                 // it rescans the assemblies every time.
                 foreach (Assembly a in AppDomain.CurrentDomain.GetAssemblies())
                 {
-                    // GetTypes throws when any loaded assembly cannot load all of its types.
-                    Type[] types = a.GetTypes();
+                    // GetTypes throws when any loaded assembly cannot load all of its types; the
+                    // types it could load are still searched.
+                    Type[] types;
+                    try
+                    {
+                        types = a.GetTypes();
+                    }
+                    catch (ReflectionTypeLoadException ex)
+                    {
+                        types = ex.Types;
+                    }
                     foreach (Type type2 in types)
                     {
+                        if (type2 == null)
+                        {
+                            continue;
+                        }
                         // Only the first FdmMessage attribute is checked; inherited attributes
                         // count too.
                         object[] attributes = type2.GetCustomAttributes(typeof(FdmMessageAttribute), true);

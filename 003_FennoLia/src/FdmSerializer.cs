@@ -212,9 +212,10 @@ namespace FennoLia
             }
             else
             {
-                while (result.Length < 3)
+                // The digits are padded after a minus sign: -5 becomes "-005".
+                while (result.TrimStart('-').Length < 3)
                 {
-                    result = "0" + result;
+                    result = result.Insert(result.StartsWith("-") ? 1 : 0, "0");
                 }
             }
             var buff = Encoding.ASCII.GetBytes(result);
@@ -241,6 +242,11 @@ namespace FennoLia
             if (result.Length > length)
             {
                 throw new FdmDataException("Numerical value is longer than field's max length");
+            }
+            // The zeros go after a minus sign: -42 in width 5 becomes "-0042".
+            if (num < 0)
+            {
+                result = "-" + result.Substring(1).PadLeft(length - 1, '0');
             }
             var buff = Encoding.ASCII.GetBytes(result);
             if (buff.Length < length)
@@ -314,9 +320,10 @@ namespace FennoLia
                         continue;
                     }
                     var buff = new byte[fieldAttribute.Length];
-                    // A short read leaves trailing zero bytes in buff, which later parsing
-                    // rejects.
-                    ms.Read(buff, 0, fieldAttribute.Length);
+                    if (ms.Read(buff, 0, fieldAttribute.Length) < fieldAttribute.Length)
+                    {
+                        throw new FdmDataException("Message shorter than its layout");
+                    }
                     object value;
                     switch (fieldAttribute.FieldFormat)
                     {
@@ -335,10 +342,14 @@ namespace FennoLia
                         value = DeserializeTime(buff);
                         break;
                     case FdmFieldFormat.Alphanumeric:
+                    case FdmFieldFormat.AlphanumericEJ:
                         value = DeserializeAlphaNumeric(buff);
                         break;
                     case FdmFieldFormat.Numerical:
-                        // Converts the long or double to the field's own type, e.g. int or string.
+                    case FdmFieldFormat.NumericalHS:
+                    case FdmFieldFormat.NumericalSpace:
+                        // Converts the long or double to the field's own type, e.g. int or string;
+                        // the parse allows the leading spaces of the space-padded formats.
                         value = Convert.ChangeType(DeserializeNumerical(buff, fieldAttribute.Precision),
                                                    fieldInfo.FieldType);
                         break;

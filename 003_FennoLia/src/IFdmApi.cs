@@ -23,7 +23,7 @@ namespace FennoLia
         /// <summary>
         /// Read-only text identifying the implementing class by its full .NET name.
         /// </summary>
-        [DispId((int)ComTypes.PROPID.version)]
+        [DispId((int)ComTypes.PROPID.description)]
         [Description("Description of the API")]
         string ApiDescription { get; }
 
@@ -151,7 +151,7 @@ namespace FennoLia
         [Description("Overview of values from the FDM unit")]
         FDMOverviewStatistics OverviewStatisticsData { get; }
 
-        [DispId((int) ComTypes.PROPID.transactiondatainternalmemory)]
+        [DispId((int) ComTypes.PROPID.transactiondatainternalmemorydata)]
         [Description("Transaction data from the internal memory of the FDM unit")]
         FDMTransactionDataInternalMemory TransactionDataInternalMemoryData { get; }
 

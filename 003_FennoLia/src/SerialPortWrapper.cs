@@ -5,8 +5,8 @@ using System.IO.Ports;
 namespace FennoLia
 {
     /// <summary>
-    /// Thin SerialPort adapter: 19200 baud, 8N1, no handshake. Every write is also copied into a
-    /// memory buffer that is never cleared.
+    /// Thin SerialPort adapter: 19200 baud, 8N1, no handshake. The last write is also copied into
+    /// a memory buffer.
     /// </summary>
     internal class SerialPortWrapper : ISerialPort, IDisposable
     {
@@ -36,13 +36,19 @@ namespace FennoLia
         public void Write(byte[] buff, int offset, int length)
         {
             _port.Write(buff, offset, length);
+            _debugBuffer.SetLength(0);
             _debugBuffer.Write(buff, offset, length);
         }
 
         public void Read(byte[] buff, int offset, int length)
         {
-            // SerialPort.Read may return fewer bytes than asked; the count is dropped here.
-            _port.Read(buff, offset, length);
+            // SerialPort.Read may return fewer bytes than asked, so it reads until all have come.
+            while (length > 0)
+            {
+                int count = _port.Read(buff, offset, length);
+                offset += count;
+                length -= count;
+            }
         }
 
         public int ReadByte()

@@ -21,6 +21,13 @@ namespace FennoLia.Tests
         public TimeSpan When;
     }
 
+    [FdmMessage('Z')]
+    public class AmountRequest : FdmRequest
+    {
+        [FdmField(5, FdmFieldFormat.Numerical)]
+        public int Amount;
+    }
+
     /// <summary>
     /// A serial port that answers from a script: each entry is what the device sends after the
     /// next write of a control character, a byte array that ReadByte hands out, or nothing
@@ -86,6 +93,40 @@ namespace FennoLia.Tests
 
             var ej = new FdmElectronicJournalRequest { DataLength = 4, FileName = "A.TXT", Data = "4142" };
             Assert.Equal("J000" + "004" + "       A.TXT" + "4142" + new string(' ', 252), Text(new FdmSerializer().Serialize(ej)));
+
+            // A minus sign comes before the padding digits.
+            request.TotalAmountTicket = -0.05;
+            Assert.Contains("H071" + "20240131" + "093005" + "00000000123" + "         RCRS1" + "    42" + "NS" + "       -005",
+                Text(new FdmSerializer().Serialize(request)));
+            Assert.Equal("Z000-0042", Text(new FdmSerializer().Serialize(new AmountRequest { Amount = -42 })));
+        }
+
+        [Fact]
+        public void SerializedRequestsReadBack()
+        {
+            var serializer = new FdmSerializer();
+            var request = new FdmHashAndSignRequest
+            {
+                TicketDate = new DateTime(2024, 1, 31), RCRSProductionNumber = "RCRS1", TicketNumber = 42, EventLabel = "NR",
+                TotalAmountTicket = -0.05, VATRate1 = 21, PLUHash = "H"
+            };
+            var back = (FdmHashAndSignRequest)serializer.DeserializeRequest(serializer.Serialize(request));
+            Assert.Equal(42, back.TicketNumber);
+            Assert.Equal(-0.05, back.TotalAmountTicket);
+            Assert.Equal(21, back.VATRate1);
+            var ej = (FdmElectronicJournalRequest)serializer.DeserializeRequest(serializer.Serialize(
+                new FdmElectronicJournalRequest { DataLength = 4, FileName = "A.TXT", Data = "4142" }));
+            Assert.Equal("4142", ej.Data);
+            Assert.Equal(-42, ((AmountRequest)serializer.DeserializeRequest(serializer.Serialize(new AmountRequest { Amount = -42 }))).Amount);
+        }
+
+        [Fact]
+        public void EachApiMemberHasADispIdOfItsOwn()
+        {
+            var ids = typeof(IFdmApi).GetMembers()
+                .SelectMany(m => m.GetCustomAttributes(typeof(System.Runtime.InteropServices.DispIdAttribute), false))
+                .Select(a => ((System.Runtime.InteropServices.DispIdAttribute)a).Value).ToList();
+            Assert.Equal(ids.Count, ids.Distinct().Count());
         }
 
         [Fact]
@@ -121,6 +162,7 @@ namespace FennoLia.Tests
             Assert.Equal("101", identity.VscVersionNumber);
 
             Assert.Throws<FdmDataException>(() => serializer.DeserializeResponse(Encoding.ASCII.GetBytes("S1")));
+            Assert.Throws<FdmDataException>(() => serializer.DeserializeResponse(Encoding.ASCII.GetBytes("S010" + "000000" + "FDM0000004")));
             Assert.Throws<FdmDataException>(() => serializer.DeserializeResponse(Encoding.ASCII.GetBytes("Q010000000")));
             Assert.Throws<FdmDataException>(() => serializer.DeserializeResponse(Encoding.ASCII.GetBytes("H010000000FDM0000004")));
             Assert.Throws<ArgumentException>(() => serializer.DeserializeResponse(new byte[0]));
