@@ -34,7 +34,7 @@ Module backofficemodule
                 End While
                 lre.Close()
             Catch ex As Exception
-
+                MsgBox(ex.Message)
             Finally
                 ' Runs also when a query throws, so the connection is closed while the lists keep
                 ' whatever was read.
@@ -63,9 +63,9 @@ Module backofficemodule
 
     Public Sub PrintFlex(lflex As C1.Win.C1FlexGrid.C1FlexGrid, lParent As Form, lPrintflags As C1.Win.C1FlexGrid.PrintGridFlags, Optional lPreview As Boolean = True, Optional lHeader As String = "", Optional lLandscape As Boolean = False)
         Dim lErrTag As Long = 0
+        Dim bShowCursors As Boolean
         Try
             Dim frm As New frmPreview
-            Dim bShowCursors As Boolean
             bShowCursors = lflex.ShowCursor ' keep the settings to reset the grid to their original state when printing is done
             frm.doc.PageLayout.PageSettings.LeftMargin = 10
             frm.doc.PageLayout.PageSettings.RightMargin = 10
@@ -115,7 +115,12 @@ Module backofficemodule
                 frm.Show()
             End If
         Catch ex As Exception
-
+            ' From lErrTag 10 on the grid may be changed for printing: it is restored.
+            If lErrTag >= 10 Then
+                lflex.ShowCursor = bShowCursors
+                lflex.Redraw = True
+            End If
+            MsgBox(ex.Message)
         End Try
     End Sub
     Function PrepareForQuery(lstring As String) As String
@@ -161,6 +166,7 @@ Module backofficemodule
                 _flex.SaveExcel(lSaveFileDialog.FileName, lSheet, C1.Win.C1FlexGrid.FileFlags.AsDisplayed)
             End If
         Catch ex As Exception
+            MsgBox(ex.Message)
 
         Finally
 

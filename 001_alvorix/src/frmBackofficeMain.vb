@@ -11,17 +11,17 @@ Public Class frmBackofficeMain
       If My.Computer.FileSystem.FileExists(fn) Then
         Try
           Dim reader As New System.IO.StreamReader(fn)
-          ' If the read fails, connectdata keeps its earlier value, and the steps below then use
-          ' that value.
+          ' If the read fails, connectdata keeps its earlier value and the file is left as it is.
           connectdata = reader.ReadToEnd()
           reader.Close()
         Catch ex As Exception
-
+          MsgBox(ex.Message)
+          Exit Sub
         End Try
       End If
       ' A file starting with "server" is taken as a plain connection string and written back
-      ' encrypted, while connectdata itself stays plain. Any other content is decrypted, and a
-      ' failed decrypt gives "".
+      ' encrypted, while connectdata itself stays plain. Any other content is decrypted; a failed
+      ' decrypt gives "", and then the connection stays as it was.
       If connectdata.StartsWith("server") Then
         Dim encrypted As String = Encrypt(connectdata)
         Dim writer As New System.IO.StreamWriter(fn)
@@ -31,6 +31,11 @@ Public Class frmBackofficeMain
         writer.Close()
       Else
         connectdata = Decrypt(connectdata)
+        If connectdata.Length = 0 Then
+          connectdata = My.Settings.connectdata
+          MsgBox("Ongeldig bestand : " & fn, MsgBoxStyle.Critical)
+          Exit Sub
+        End If
       End If
       ' The setting holds the plain string, so the next load connects without opening the file
       ' again.

@@ -37,10 +37,11 @@ Public Class frmFinances
         Dim myconn As New MySqlConnection(connectdata)
         cbUser.Items.Clear()
         Try
-            myconn.Open()
-            ' ID 0 means all users; GetData adds no user filter for 0.
+            ' ID 0 means all users; GetData adds no user filter for 0. It is there even when the
+            ' query below fails.
             cbUser.Items.Add(New lstItem(0, "Alle gebruikers", ""))
             cbUser.SelectedIndex = 0
+            myconn.Open()
             Dim strsql As String = "select tblticket.flduserid, (select fldusername from tblusers where tblusers.flduserid = tblticket.flduserid) as username from tblticket where fldz >= " & itemfrom.GetID & " and fldZ <= " & itemto.GetID & " group by tblticket.flduserid order by username;"
             Dim cmd As New MySqlCommand(strsql, myconn)
             Dim rs As MySqlDataReader = cmd.ExecuteReader
@@ -49,6 +50,7 @@ Public Class frmFinances
             Loop
             rs.Close()
         Catch ex As Exception
+            MsgBox(ex.Message)
             Exit Sub
         Finally
             If myconn.State <> ConnectionState.Closed Then myconn.Close()
@@ -231,6 +233,9 @@ Public Class frmFinances
             cmd.Parameters.AddWithValue("@method", status)
             cmd.ExecuteNonQuery()
         Catch ex As Exception
+            ' The amount was not stored: the difference is left as it was.
+            MsgBox(ex.Message)
+            Exit Sub
         Finally
             If myconn.State <> ConnectionState.Closed Then myconn.Close()
         End Try

@@ -125,9 +125,6 @@ Public Class frmPriceChange
                         sqlparams.Add(New MySql.Data.MySqlClient.MySqlParameter("@tva4_" & i, Trim(Str(vsProducts(i, "btw4")))))
                         sqlparams.Add(New MySql.Data.MySqlClient.MySqlParameter("@tva5_" & i, Trim(Str(vsProducts(i, "btw5")))))
                         sqlparams.Add(New MySql.Data.MySqlClient.MySqlParameter("@id" & i, CStr(Product.GetID)))
-                        ' The row is marked clean as soon as its statements are queued, before the
-                        ' command is run.
-                        vsProducts.Rows(i).UserData = 0
 
                         sLog = EJL("Productid : " & Product.GetID, 1)
                         sLog = sLog & EJL("Omschrijving : " & Product.GetDescription, 1)
@@ -153,6 +150,11 @@ Public Class frmPriceChange
                     Dim sqlcmd = New MySql.Data.MySqlClient.MySqlCommand(sqlquery, sqlconn)
                     sqlcmd.Parameters.AddRange(sqlparams.ToArray())
                     sqlcmd.ExecuteNonQuery()
+                    ' The rows are marked clean only once the command has run, so a failed save
+                    ' sends them again next time.
+                    For i = 1 To vsProducts.Rows.Count - 1
+                        vsProducts.Rows(i).UserData = 0
+                    Next
                 End If
 
             Catch ex As Exception

@@ -48,7 +48,7 @@ Public Class frmProducts
                 ' data as the designer sets.
                 vsProducts.Subtotal(C1.Win.C1FlexGrid.AggregateEnum.Sum, 0, -1, 5, "Totaal voor{0}")
             Catch ex As Exception
-
+                MsgBox(ex.Message)
             Finally
                 vsProducts.ResumeLayout()
                 If connection.State <> ConnectionState.Closed Then

@@ -82,6 +82,7 @@ Public Class frmtva
                     vsTVA.Subtotal(C1.Win.C1FlexGrid.AggregateEnum.Sum, 0, -1, i)
                 Next
             Catch ex As Exception
+                MsgBox(ex.Message)
             Finally
                 vsTVA.ResumeLayout()
                 ' Runs even after a failed step, so the connection is always released.

@@ -17,20 +17,6 @@ Public Class SetupTests
         End Using
     End Sub
 
-    ''' <summary>Answers the message boxes that show next, in order.</summary>
-    Private Shared Sub AnswerMessages(ParamArray answers() As DialogResult)
-        Dim answered As New List(Of Form)
-        Dim timer As New System.Windows.Forms.Timer With {.Interval = 50}
-        AddHandler timer.Tick, Sub()
-                                   Dim box = Application.OpenForms.OfType(Of Form)().FirstOrDefault(Function(f) f.Visible AndAlso f.Modal AndAlso f.GetType().Name = "MessageBoxForm" AndAlso Not answered.Contains(f))
-                                   If box Is Nothing Then Return
-                                   box.DialogResult = answers(answered.Count)
-                                   answered.Add(box)
-                                   If answered.Count = answers.Length Then timer.Stop()
-                               End Sub
-        timer.Start()
-    End Sub
-
     Private Shared Function OpenSetup() As Dalbelix.frmSetup
         Dim f As New Dalbelix.frmSetup()
         f.Show()

@@ -13,6 +13,21 @@ Public Module FormDriver
         timer.Start()
     End Sub
 
+    ''' <summary>Answers the message boxes that show next, in order; the list holds those answered.</summary>
+    Public Function AnswerMessages(ParamArray answers() As DialogResult) As List(Of Form)
+        Dim answered As New List(Of Form)
+        Dim timer As New System.Windows.Forms.Timer With {.Interval = 50}
+        AddHandler timer.Tick, Sub()
+                                   Dim box = Application.OpenForms.OfType(Of Form)().FirstOrDefault(Function(f) f.Visible AndAlso f.Modal AndAlso f.GetType().Name = "MessageBoxForm" AndAlso Not answered.Contains(f))
+                                   If box Is Nothing Then Return
+                                   box.DialogResult = answers(answered.Count)
+                                   answered.Add(box)
+                                   If answered.Count = answers.Length Then timer.Stop()
+                               End Sub
+        timer.Start()
+        Return answered
+    End Function
+
     ''' <summary>Answers the next open or save dialog (Mono's own file dialog form) with path, typed into its file name box.</summary>
     Public Sub AnswerFileDialog(path As String)
         AnswerDialog(Of Form)(Sub(f)

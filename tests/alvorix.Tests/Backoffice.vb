@@ -10,6 +10,8 @@ Public NotInheritable Class Backoffice
 
     Public Const Database As String = "dalbelix_backoffice"
     Public Shared ReadOnly ConnectionString As String = "server=127.0.0.1;database=" & Database & ";uid=dalbelix;pwd=dalbelix;"
+    ''' <summary>A connection that fails: its database does not exist.</summary>
+    Public Shared ReadOnly Unreachable As String = "server=127.0.0.1;database=dalbelix_none;uid=dalbelix;pwd=dalbelix;"
 
     Public Shared Sub NewDatabase()
         Using conn As New MySqlConnection("server=127.0.0.1;uid=dalbelix;pwd=dalbelix;")

@@ -44,6 +44,14 @@ Public Class BackofficeTests
             ' written back in the register's encryption
             Assert.Equal(Dalbelix.Encrypt(Backoffice.ConnectionString), IO.File.ReadAllText(file).Trim())
         Next
+        ' a file that does not decrypt is told and keeps the connection
+        IO.File.WriteAllText(file, "no connection")
+        AnswerFileDialog(file)
+        Dim boxes = AnswerMessages(DialogResult.OK)
+        main.btOpen.PerformClick()
+        Assert.Single(boxes)
+        Assert.Equal(Backoffice.ConnectionString, alvorix.My.MySettings.Default.connectdata)
+        Assert.Equal(Backoffice.ConnectionString, alvorix.backofficemodule.connectdata)
         main.Close()
     End Sub
 
@@ -92,6 +100,13 @@ Public Class BackofficeTests
         Assert.Equal("12%", tva.vsTVA(1, 0))
         Assert.Equal(12D, CDec(tva.vsTVA(1, 3)))
         Assert.Equal(19D, CDec(tva.vsTVA(tva.vsTVA.Rows.Count - 1, 3)))
+
+        ' a report that cannot be read is told
+        alvorix.backofficemodule.connectdata = Backoffice.Unreachable
+        Dim boxes = AnswerMessages(DialogResult.OK, DialogResult.OK)
+        products.btRun.PerformClick()
+        tva.btRun.PerformClick()
+        Assert.Equal(2, boxes.Count)
         main.Close()
     End Sub
 
@@ -110,6 +125,17 @@ Public Class BackofficeTests
         Assert.Equal(-0.5D, CDec(finances.vsf(2, 4)))
         Assert.Equal(System.Drawing.Color.Red, finances.vsf.GetCellStyle(2, 4).BackColor)
         Assert.Equal(6.5D, CDec(Backoffice.Query("select fldamount from tblfinance where fldz = 1 and flduserid = 1 and fldmethod = 'Cash'")))
+        ' a count that cannot be stored is told and leaves the difference; a user list that cannot
+        ' be read still offers all users
+        alvorix.backofficemodule.connectdata = Backoffice.Unreachable
+        Dim boxes = AnswerMessages(DialogResult.OK, DialogResult.OK)
+        EditCell(finances.vsf, 2, 3, "6.00")
+        Assert.Equal(-0.5D, CDec(finances.vsf(2, 4)))
+        finances.cbtoz.SelectedIndex = 1
+        Assert.Equal(2, boxes.Count)
+        Assert.Equal(0L, CType(finances.cbUser.SelectedItem, backofficelibrary.lstItem).GetID())
+        alvorix.backofficemodule.connectdata = Backoffice.ConnectionString
+        EditCell(finances.vsf, 2, 3, "6.50")
         ' the grand total follows the count; the total row cannot be edited
         Dim total = finances.vsf.Rows.Count - 1
         Assert.Equal(6.5D, CDec(finances.vsf(total, 3)))
@@ -131,6 +157,12 @@ Public Class BackofficeTests
         Dim row = Enumerable.Range(1, prices.vsProducts.Rows.Count - 1).First(Function(r) prices.vsProducts(r, "product").ToString() = "Cola")
         Assert.IsType(Of backofficelibrary.lstItem)(prices.vsProducts(row, 1))
         EditCell(prices.vsProducts, row, prices.vsProducts.Cols("price1").Index, "2.80")
+        ' a save that fails is told, and the next save sends the row again
+        alvorix.backofficemodule.connectdata = Backoffice.Unreachable
+        Dim boxes = AnswerMessages(DialogResult.OK)
+        prices.btSave.PerformClick()
+        Assert.Single(boxes)
+        alvorix.backofficemodule.connectdata = Backoffice.ConnectionString
         prices.btSave.PerformClick()
         Assert.Equal(2.8D, CDec(Backoffice.Query("select fldprice1 from tblproducts where fldproductid = 4")))
         Assert.Equal(2.2D, CDec(Backoffice.Query("select fldprice1 from tblproducts where fldproductid = 5")))
