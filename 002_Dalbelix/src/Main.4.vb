@@ -20,6 +20,7 @@ Partial Public Class Main
     ''' </summary>
     Private Function PrintUser(ByVal dbconn As MySqlConnection, Optional ByVal lUserid As Long = 0, Optional ByVal lPrinterinit As Boolean = True, Optional ByRef ljournal As String = "", Optional ByVal lz As Long = 0, Optional ByVal Extended As Boolean = True) As String
         PrintUser = ""
+        Dim MyData As MySqlDataReader = Nothing
         Try
 
 
@@ -28,7 +29,7 @@ Partial Public Class Main
             If dbconn.State = ConnectionState.Open = False Then dbconn.Open()
 
             Dim sSQL As String = ""
-            Dim Mycommand As MySqlCommand, MyData As MySqlDataReader
+            Dim Mycommand As MySqlCommand
             Dim lfrom As String
             Dim lto As String
             Dim licklot As String = ""
@@ -285,7 +286,8 @@ Partial Public Class Main
             End If
         Catch ex As Exception
             ' The function still returns whatever text was built before the failure, so a caller
-            ' can get a truncated report.
+            ' can get a truncated report. A reader left open is closed so the connection stays usable.
+            If MyData IsNot Nothing AndAlso Not MyData.IsClosed Then MyData.Close()
             RegisterError(ex.Message, MethodBase.GetCurrentMethod().Name, True)
         End Try
         Return PrintUser

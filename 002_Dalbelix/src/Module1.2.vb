@@ -357,7 +357,8 @@ Partial Module Module1
 
     ''' <summary>
     ''' Builds the job text for the sync tool. It copies every table from the source (Settings 10 to
-    ''' 13) to the target (Settings 119 to 122) and stops at the first error.
+    ''' 13) to the target (Settings 119 to 122) and stops at the first error. The setting values are
+    ''' escaped for XML.
     ''' </summary>
     Function CreateSyncXML() 'Return XML
         Dim sReturn As String = "<?xml version=""1.0"" encoding=""UTF-8""?>" & vbLf
@@ -369,9 +370,9 @@ Partial Module Module1
         sReturn &= "<passwords isencoded=""no"" />" & vbLf
         'source
         sReturn &= "<source>" & vbLf
-        sReturn &= "<host>" & Settings(10) & "</host>" & vbLf
-        sReturn &= "<user>" & Settings(12) & "</user>" & vbLf
-        sReturn &= "<pwd>" & Settings(13) & "</pwd>" & vbLf
+        sReturn &= "<host>" & Security.SecurityElement.Escape(Settings(10)) & "</host>" & vbLf
+        sReturn &= "<user>" & Security.SecurityElement.Escape(Settings(12)) & "</user>" & vbLf
+        sReturn &= "<pwd>" & Security.SecurityElement.Escape(Settings(13)) & "</pwd>" & vbLf
 
         ' The port is fixed at 3306 for both ends and is not read from Settings.
         sReturn &= "<port>3306</port>" & vbLf
@@ -383,13 +384,13 @@ Partial Module Module1
         sReturn &= "<cacert></cacert>" & vbLf
         sReturn &= "<cipher></cipher>" & vbLf
         sReturn &= "<charset></charset>" & vbLf
-        sReturn &= "<database>" & Settings(11) & "</database>" & vbLf
+        sReturn &= "<database>" & Security.SecurityElement.Escape(Settings(11)) & "</database>" & vbLf
         sReturn &= "</source>" & vbLf
         'target
         sReturn &= "<target>" & vbLf
-        sReturn &= "<host>" & Settings(119) & "</host>" & vbLf
-        sReturn &= "<user>" & Settings(121) & "</user>" & vbLf
-        sReturn &= "<pwd>" & Settings(122) & "</pwd>" & vbLf
+        sReturn &= "<host>" & Security.SecurityElement.Escape(Settings(119)) & "</host>" & vbLf
+        sReturn &= "<user>" & Security.SecurityElement.Escape(Settings(121)) & "</user>" & vbLf
+        sReturn &= "<pwd>" & Security.SecurityElement.Escape(Settings(122)) & "</pwd>" & vbLf
         sReturn &= "<port>3306</port>" & vbLf
         sReturn &= "<compressed>0</compressed><readonly>0</readonly>" & vbLf
         sReturn &= "<ssl>0</ssl>" & vbLf
@@ -399,7 +400,7 @@ Partial Module Module1
         sReturn &= "<cacert></cacert>" & vbLf
         sReturn &= "<cipher></cipher>" & vbLf
         sReturn &= "<charset></charset>" & vbLf
-        sReturn &= "<database>" & Settings(120) & "</database>" & vbLf
+        sReturn &= "<database>" & Security.SecurityElement.Escape(Settings(120)) & "</database>" & vbLf
         sReturn &= "</target>" & vbLf
         sReturn &= "<tables all=""yes"" />" & vbLf
         sReturn &= "<sync_action type=""directsync"" />" & vbLf

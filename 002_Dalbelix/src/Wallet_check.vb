@@ -10,12 +10,12 @@ Public Class Wallet_check
     Dim real As Decimal = 0
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        ' The form has no control box. This button saves and then closes it.
-        save()
-        Me.Close()
+        ' The form has no control box. This button saves and then closes it; a failed save keeps
+        ' it open.
+        If save() Then Me.Close()
     End Sub
 
-    Private Sub save()
+    Private Function save() As Boolean
         Dim query As String = ""
         Dim parameters As New List(Of MySqlParameter)
         ' Row 0 is the header. Rows whose amount is not numeric are skipped, so nothing is written
@@ -38,6 +38,8 @@ Public Class Wallet_check
 
             End If
         Next
+        ' With no counted rows there is nothing to write.
+        If query.Length = 0 Then Return True
 
         Dim connection As New MySqlConnection(Connectdata)
         Dim command As MySqlCommand
@@ -51,11 +53,13 @@ Public Class Wallet_check
             Next
             command.ExecuteNonQuery()
         Catch ex
+            RegisterError(ex.Message, System.Reflection.MethodBase.GetCurrentMethod().Name, True)
+            Return False
         Finally
             connection.Close()
         End Try
-
-    End Sub
+        Return True
+    End Function
 
 
     Private Sub Wallet_check_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Shown
@@ -137,6 +141,7 @@ Public Class Wallet_check
             datareader.Close()
 
         Catch ex
+            RegisterError(ex.Message, System.Reflection.MethodBase.GetCurrentMethod().Name, True)
         Finally
             ' Any state other than Closed (0) is closed here.
             If connection.State Then connection.Close()

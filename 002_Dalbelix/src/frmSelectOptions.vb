@@ -61,6 +61,14 @@ Public Class frmSelectOptions
         DialogResult = DialogResult.OK
     End Sub
 
+    ''' <summary>The summed price of the options that a line's comment names, as btOK joins them.</summary>
+    Public Function OptionPrice(comments As String) As Decimal
+        Dim names = Split("" & comments, ", ")
+        For i = 0 To lstoptions.Items.Count - 1
+            If Array.IndexOf(names, lstoptions.Items(i).ToString()) >= 0 Then OptionPrice += prices(i)
+        Next
+    End Function
+
     Private Sub frmSelectOptions_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Me.KeyPress
         If HIDCancel(e.KeyChar) Then DialogResult = DialogResult.Abort
     End Sub

@@ -147,8 +147,8 @@ Partial Public Class frmSetup
             ' Nothing at all happens, with no message, unless recipient, sender and server are all
             ' filled in.
             If txtMailadres.Text.Length > 0 And txtmailfrom.Text.Length > 0 And txtMailserver.Text.Length > 0 Then
-                Dim mailer As New SmtpClient
-                Dim mail As New MailMessage
+                ' Both are released after the send, also when it fails.
+                Using mailer As New SmtpClient, mail As New MailMessage
 
                 mailer.UseDefaultCredentials = False
                 ' Credentials are set only when both user and password are given; otherwise the
@@ -165,8 +165,6 @@ Partial Public Class frmSetup
 
                 mailer.Host = txtMailserver.Text
 
-                mail = New MailMessage
-
                 mail.From = New MailAddress(txtmailfrom.Text)
                 mail.To.Add(txtMailadres.Text)
                 mail.Subject = "Testmail vanuit cassys"
@@ -175,6 +173,7 @@ Partial Public Class frmSetup
 
                 mailer.Send(mail)
                 MessageBox.Show("Mail verstuurd naar " & txtMailadres.Text, "Melding", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                End Using
             End If
         Catch ex As Exception
             ' A malformed address or an SMTP failure ends up here and is shown as is.

@@ -323,7 +323,7 @@ Partial Public Class frmSetup
             vsAPI.Item(row, "lastuser") = dbReader("lastuser")
             vsAPI.Item(row, "fldlastlogon") = dbReader("fldlastlogon")
             ' Permanent terminals cannot be edited in the grid. CBool fails on a NULL
-            ' fldpermanent, which sends control to err_handler with the reader still open.
+            ' fldpermanent, which sends control to err_handler, where the reader is closed.
             vsAPI.Rows.Item(row).AllowEditing = Not CBool(dbReader("fldpermanent"))
         End While
         dbReader.Close()
@@ -332,6 +332,7 @@ Partial Public Class frmSetup
         Exit Sub
 err_handler:
         ShowErrorMessages(Err, Err.Description, MsgBoxStyle.OkOnly, Me.Name, "GetCommonSettings", User)
+        If dbReader IsNot Nothing AndAlso Not dbReader.IsClosed Then dbReader.Close()
         ' The error line is added to whatever log text was built before the failure, and the
         ' result is saved.
         eventlogstr &= EJL("ERROR ophalen algemene instellingen", 3)

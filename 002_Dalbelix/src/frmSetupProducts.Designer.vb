@@ -359,7 +359,7 @@ Partial Class frmSetupProducts
         '
         'PictureBox2
         '
-        Me.PictureBox2.Image = My.Resources.Resources.maximumstock
+        Me.PictureBox2.Image = My.Resources.Resources.minimumstock
         Me.PictureBox2.Location = New System.Drawing.Point(11, 66)
         Me.PictureBox2.Margin = New System.Windows.Forms.Padding(4)
         Me.PictureBox2.Name = "PictureBox2"
@@ -369,7 +369,7 @@ Partial Class frmSetupProducts
         '
         'PictureBox1
         '
-        Me.PictureBox1.Image = My.Resources.Resources.minimumstock
+        Me.PictureBox1.Image = My.Resources.Resources.maximumstock
         Me.PictureBox1.Location = New System.Drawing.Point(11, 110)
         Me.PictureBox1.Margin = New System.Windows.Forms.Padding(4)
         Me.PictureBox1.Name = "PictureBox1"

@@ -123,6 +123,7 @@ Public Class frmWalletAll
             datareader.Close()
             cbusers.SelectedIndex = 0
         Catch ex As Exception
+            RegisterError(ex.Message, System.Reflection.MethodBase.GetCurrentMethod().Name, True)
         Finally
             Connection.Close()
             Me.Cursor = Windows.Forms.Cursors.Default
@@ -240,6 +241,7 @@ Public Class frmWalletAll
             End While
             datareader.Close()
         Catch ex As Exception
+            RegisterError(ex.Message, System.Reflection.MethodBase.GetCurrentMethod().Name, True)
         Finally
             ' The connection may never have opened if building or opening failed.
             If Connection.State <> ConnectionState.Closed Then
@@ -254,11 +256,10 @@ Public Class frmWalletAll
 
 
     ''' <summary>
-    ''' The form closes after save whatever the outcome, since save returns nothing.
+    ''' The form closes after a successful save; a failed save keeps it open.
     ''' </summary>
     Private Sub Button1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.Click
-        save()
-        Me.Close()
+        If save() Then Me.Close()
     End Sub
 
     Private Sub vsrealpay_AfterEdit(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.RowColEventArgs) Handles vsrealpay.AfterEdit
@@ -272,7 +273,7 @@ Public Class frmWalletAll
         txtpayed.Text = Format(real, "fixed")
     End Sub
 
-    Private Sub save()
+    Private Function save() As Boolean
         Dim SQL As String = ""
         Dim lamount As Decimal
         Dim params As New List(Of MySqlParameter)
@@ -307,11 +308,14 @@ Public Class frmWalletAll
                 QueryCmd.Parameters.AddRange(params.ToArray())
                 QueryCmd.ExecuteNonQuery()
             Catch ex As Exception
+                RegisterError(ex.Message, System.Reflection.MethodBase.GetCurrentMethod().Name, True)
+                Return False
             Finally
                 Connection.Close()
             End Try
         End If
-    End Sub
+        Return True
+    End Function
 
     Private Sub btSave_Click(sender As Object, e As EventArgs) Handles btSave.Click
         save()

@@ -65,6 +65,7 @@ Public Class frmcatconnection
             End If
         Catch ex As Exception
             writelog("startserver" & vbCrLf & ex.Message & vbCrLf & ex.ToString)
+            TCPclnt.Close()
         End Try
         Return rcode
     End Function
@@ -90,12 +91,13 @@ Public Class frmcatconnection
     Public Sub ReadSocket()
         Do
             Try
-                ' New Byte(100) holds 101 bytes. At most 100 are read each time, and the unused
-                ' tail stays zero.
+                ' New Byte(100) holds 101 bytes. At most 100 are read each time, and only the bytes
+                ' read are used; 0 means the server closed the connection.
                 readBuffer = New Byte(100) {}
 
-                stm.Read(readBuffer, 0, 100)
-                Dim ReadString As String = System.Text.Encoding.ASCII.GetString(readBuffer)
+                Dim count As Integer = stm.Read(readBuffer, 0, 100)
+                If count = 0 Then Exit Do
+                Dim ReadString As String = System.Text.Encoding.ASCII.GetString(readBuffer, 0, count)
                 Dim mess As String = ReadString.Trim
                 Addmessage(mess)
             Catch ex As Exception
@@ -175,13 +177,13 @@ Public Class frmcatconnection
                     If stm IsNot Nothing Then
                         stm.Write(writeBuffer, 0, writeBuffer.Length)
                     End If
+                    rvalue = True
+                    txtstatus.AppendText("Sending succesful" & vbCrLf)
+                    writelog("Sending succesful")
                 Catch ex As Exception
                     txtstatus.AppendText("Sending message failed" & vbCrLf)
                     writelog("Sending message failed")
                 End Try
-                rvalue = True   
-                txtstatus.AppendText("Sending succesful" & vbCrLf)
-                writelog("Sending succesful")
             Else
 
                 txtstatus.AppendText("Server not connected" & vbCrLf)

@@ -163,21 +163,22 @@ Partial Public Class frmsales
                     ' are overwritten, so it carries the values the row had before the options
                     ' were applied.
                     lstsales.Add(New Library.Ticketline(vsSales.Item(vsSales.Row, "fldproductid"), vsSales.Item(vsSales.Row, "fldqty") * -1, vsSales.Item(vsSales.Row, "fldprice"), vsSales.Item(vsSales.Row, "flddescription"), vsSales.Item(vsSales.Row, "fldcomments"), vsSales.Item(vsSales.Row, "fldtva"), vsSales.Item(vsSales.Row, "fldtypeproduct"), 0))
-                    ' The option price is added on top of the line's current price. Example: 4.00
-                    ' plus 0.50 for options is 4.50, and with qty 2 the subtotal is 9.00.
-                    Dim newprice As Decimal = CDec(vsSales.Item(vsSales.Row, "fldprice"))
+                    ' The option price is added on top of the line's price without the options it
+                    ' had. Example: 4.00 plus 0.50 for options is 4.50, and with qty 2 the subtotal
+                    ' is 9.00.
+                    Dim newprice As Decimal = CDec(vsSales.Item(vsSales.Row, "fldprice")) - frmSelectOptions.OptionPrice(vsSales.Item(vsSales.Row, "fldcomments"))
                     Dim description As String = frmSelectOptions.OptionDescription
                     newprice += frmSelectOptions.AddOptionPrice
                     vsSales.Item(vsSales.Row, "fldprice") = newprice
                     vsSales.Item(vsSales.Row, "fldcomments") = description
                     Dim Connect As New MySqlConnection(Connectdata)
-                    Dim productdescription As String = ""
-                    ' A failed description lookup is ignored and leaves the description empty
-                    ' apart from any option text.
+                    ' A failed description lookup is logged and keeps the line's product name.
+                    Dim productdescription As String = Split(vsSales.Item(vsSales.Row, "flddescription"), vbCrLf)(0)
                     Try
                         Connect.Open()
                         productdescription = GetProductDescription(Connect, vsSales.Item(vsSales.Row, "fldproductid"))
                     Catch ex As Exception
+                        RegisterError(ex.Message, System.Reflection.MethodInfo.GetCurrentMethod.Name, False)
                     Finally
                         If Not Connect.State = ConnectionState.Closed Then
                             Connect.Close()

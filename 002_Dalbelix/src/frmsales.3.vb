@@ -164,6 +164,7 @@ Partial Public Class frmsales
                     DBReader.Close()
 
                 Catch ex As Exception
+                    RegisterError(ex.Message, System.Reflection.MethodBase.GetCurrentMethod().Name)
                 Finally
                     If DBCon.State <> ConnectionState.Closed Then
                         DBCon.Close()

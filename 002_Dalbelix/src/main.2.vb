@@ -540,9 +540,10 @@ blector:
             ' DIVERSE lookup.
             If sql.Length > 0 Then
                Dim cmd = New MySqlCommand(sql, conn)
-               ' The version row is placed at the front of the batch, with ?settingsversion bound
-               ' to the in-memory version after all blocks have run.
-               sql = "replace into tblsettings (fldid,fldvalue,fldterminal)values(66,?settingsversion,'00000000');" + sql
+               ' The version row is placed at the end of the batch, so it is written only when every
+               ' upgrade before it has run, with ?settingsversion bound to the in-memory version
+               ' after all blocks have run.
+               sql = sql + "replace into tblsettings (fldid,fldvalue,fldterminal)values(66,?settingsversion,'00000000');"
                cmd.CommandText = sql
                cmd.Parameters.AddWithValue("?settingsversion", Settings(66))
                cmd.ExecuteNonQuery()

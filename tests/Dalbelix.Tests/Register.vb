@@ -14,6 +14,8 @@ Public NotInheritable Class Register
     Public Const Database As String = "dalbelix_test"
     Public Shared ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "dalbelixtest-" & Guid.NewGuid().ToString("N"))
     Public Shared ReadOnly ConnectionString As String = "server=127.0.0.1;database=" & Database & ";uid=dalbelix;pwd=dalbelix;"
+    ''' <summary>A connection that fails: its database does not exist.</summary>
+    Public Shared ReadOnly Unreachable As String = "server=127.0.0.1;database=dalbelix_none;uid=dalbelix;pwd=dalbelix;"
     Public Const PrinterPort As Integer = 19100
     Private ReadOnly processes As New List(Of Process)
 

@@ -31,6 +31,16 @@ Public Class RuleTests
     End Sub
 
     <Fact>
+    Public Sub SyncJobHoldsTheSettingsAsXmlText()
+        Dalbelix.ClearSettings()
+        Dalbelix.Settings(12) = "kassa<1>"
+        Dalbelix.Settings(13) = "p&w"
+        Dim job = System.Xml.Linq.XDocument.Parse(CStr(Dalbelix.CreateSyncXML()))
+        Assert.Equal("kassa<1>", job.Descendants("user").First().Value)
+        Assert.Equal("p&w", job.Descendants("pwd").First().Value)
+    End Sub
+
+    <Fact>
     Public Sub TextHelpers()
         Assert.Equal("it\'s a \\ test", Dalbelix.PrepareForQuery("it's a \ test"))
         Assert.Equal(vbTab & vbTab & "poort : 1" & vbCrLf, Dalbelix.EJL("poort : 1", 2))

@@ -119,7 +119,7 @@ Public Class SalesTests
 
     <Fact>
     Public Sub BarcodesFromTheScannerAndTheSerialReader()
-        Register.NewDatabase()
+        Register.NewDatabase(extraSql:="insert into tblsettings values (116, '1', '00000000');")
         Dim main = Register.StartMain()
         Dim sales = Register.OpenSales(main, 1)
         ' a scanner types on whichever control has the focus: its Enter clicks no button
@@ -128,6 +128,16 @@ Public Class SalesTests
         main.ShowBarcode("5449000000996" & vbCr)
         Assert.Equal({"D 2 Cola 5.00"}, Rows(sales))
         Assert.Equal(Dalbelix.GetLG(78, True) & "5449000000996", main.lbllastbarcode.Text)
+        ' a barcode search that cannot reach the database is told
+        Dalbelix.Connectdata = Register.Unreachable
+        AnswerDialog(Of Dalbelix.frmBarcodeSearch)(Sub(f)
+                                                       f.txtbarcode.Text = "5449000000996"
+                                                       f.btOK.PerformClick()
+                                                   End Sub)
+        Dim boxes = AnswerMessages(DialogResult.OK)
+        sales.btGetBarcode.PerformClick()
+        Assert.Single(boxes)
+        Dalbelix.Connectdata = Register.ConnectionString
         sales.Close()
         Register.StopMain(main)
     End Sub
@@ -160,6 +170,13 @@ Public Class SalesTests
         Assert.Equal("€ 17.50", sales.lbltotal.Text)
         ' the option change is two more lines in the change log
         Assert.Equal("4", sales.btAccept.Text)
+        ' options chosen again replace the line's options and their price
+        AnswerDialog(Of Dalbelix.frmSelectOptions)(Sub(f)
+                                                                f.lstoptions.SetItemChecked(0, True)
+                                                                f.btOK.PerformClick()
+                                                            End Sub)
+        Register.Raise(sales.vsSales, "OnDoubleClick", EventArgs.Empty)
+        Assert.Equal("H 1 Spaghetti" & vbCrLf & "    Extra kaas 13.00", Rows(sales)(0))
         sales.Close()
         Register.StopMain(main)
     End Sub

@@ -28,6 +28,14 @@ Public Class StartTests
         Assert.Equal(Dalbelix.GetLG(5, True), main.lbllicense.Text)
         Assert.Equal(0L, Register.Query("select count(*) from tblerror where fldmessage like '%Duplicate%'"))
         Register.StopMain(main)
+
+        ' an upgrade that fails leaves the version unchanged, so the next start tries again
+        Register.NewDatabase(extraSql:="alter table tblticket add fldround decimal(10,2) default '0' NOT NULL;")
+        Dim boxes = AnswerMessages(DialogResult.OK)
+        main = Register.StartMain()
+        Assert.Single(boxes)
+        Assert.Null(Register.Query("select fldvalue from tblsettings where fldid = 66"))
+        Register.StopMain(main)
     End Sub
 
     <Fact>

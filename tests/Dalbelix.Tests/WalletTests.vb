@@ -9,6 +9,16 @@ Public Class WalletTests
         "insert into tblticket (fldticketid, fldz, flduserid, flddatetime, fldterminal) values (1, 0, 1, now(), 'pc'), (2, 0, 2, now(), 'pc'), (3, 0, 2, now(), 'pc');" &
         "insert into tblticketpay (fldticketid, fldpaymethod, fldamount) values (1, 'Cash', 10), (2, 'Cash', 5), (3, 'Visa', 7);"
 
+    ''' <summary>A count that cannot be saved is told, and its screen stays open.</summary>
+    Private Shared Sub FailedSaveStaysOnScreen(wallet As Form, close As Button)
+        Dalbelix.Connectdata = Register.Unreachable
+        Dim boxes = AnswerMessages(DialogResult.OK)
+        close.PerformClick()
+        Assert.Single(boxes)
+        Assert.True(wallet.Visible)
+        Dalbelix.Connectdata = Register.ConnectionString
+    End Sub
+
     <Fact>
     Public Sub FinancieelShowsEachMethodPerCashierAndSavesTheCount()
         Register.NewDatabase()
@@ -31,6 +41,7 @@ Public Class WalletTests
         EditCell(wallet.vsrealpay, 1, wallet.vsrealpay.Cols("supervisor").Index, "admin")
         Assert.Equal("5.00", wallet.txtpayed.Text)
         Assert.Equal("-7.00", wallet.txtdifference.Text)
+        FailedSaveStaysOnScreen(wallet, wallet.Button1)
         wallet.btSave.PerformClick()
         wallet.Close()
 
@@ -64,6 +75,7 @@ Public Class WalletTests
         EditCell(wallet.vsrealpay, 3, wallet.vsrealpay.Cols("amount").Index, "7")
         Assert.Equal("12.00", wallet.txtpayed.Text)
         Assert.Equal("0.00", wallet.txtdifference.Text)
+        FailedSaveStaysOnScreen(wallet, wallet.Button1)
         wallet.Button1.PerformClick()
         Assert.Equal(12D, CDec(Register.Query("select sum(fldamount) from tblrealreceipt where fldz = 0 and flduserid = 2")))
 
