@@ -221,7 +221,6 @@ namespace FennoLia
             try
             {
                 var path = System.IO.Directory.GetCurrentDirectory();
-                var LogPath = "";
 
                 var fqfn = System.IO.Path.Combine(path, C_LOGGING_FILE);
                 if (!System.IO.File.Exists(fqfn))
@@ -230,7 +229,7 @@ namespace FennoLia
                     return;
                 }
 
-                LogPath = System.IO.File.ReadAllText(fqfn);
+                var LogPath = System.IO.File.ReadAllText(fqfn);
 
                 if (LogPath != "")
                 {
@@ -546,7 +545,6 @@ namespace FennoLia
             {
                 CcFirmwareVersion = response.FdmFirmwareVersionNumber;
                 CcProductionNumber = response.FdmProductionNumber;
-                CcFirmwareVersion = response.FdmFirmwareVersionNumber;
                 VscIdentificationNumber = response.VscIdentificationNumber;
                 CcCommunicationProtocolVersion = response.FdmComProtocolVersion;
                 VscVersionNumber = response.VscVersionNumber;
@@ -701,9 +699,7 @@ namespace FennoLia
             }
 
             FdmTransactiondataInternalMemoryResponse response;
-            // Placeholder value only. It is always replaced by the parsed date or the method
-            // returns early.
-            var date = DateTime.Now;
+            DateTime date;
             try
             {
                 date = ParseDate(transactionDate);
@@ -893,20 +889,18 @@ namespace FennoLia
             // high & low 4 bits must be seperated %F0%D0%A0%E0 >> F0 D0 A0 E0
             // convert to hex representation without the % symbol
             string sOutput = "";
-            string sEJdataEJ = "";
 
             // Each character becomes two uppercase hex digits, high nibble first. For example, 'A'
             // (0x41) gives "41". Only the low 8 bits of each char are kept, so characters above
             // 0xFF lose their high byte.
             foreach (char nValue in EJData)
             {
-                byte nValue1 = (byte)((int)nValue & 0x0F);
-                byte nValue2 = (byte)(((int)nValue & 0xF0) >> 4);
-                sEJdataEJ += nValue2.ToString("X");
-                sEJdataEJ += nValue1.ToString("X");
+                byte nValue1 = (byte)(nValue & 0x0F);
+                byte nValue2 = (byte)((nValue & 0xF0) >> 4);
+                sOutput += nValue2.ToString("X");
+                sOutput += nValue1.ToString("X");
             }
 
-            sOutput = sEJdataEJ;
             // fill with leading spaces to a length of 256 characters
             while (sOutput.Length < 256)
                 sOutput = " " + sOutput;

@@ -20,18 +20,18 @@ namespace FennoLia
         {
             // The key includes the base class so a request and a response can share one
             // identifier.
-            string type = identifier + "_" + baseClass.FullName;
-            _cache[type] = messageType;
+            string key = identifier + "_" + baseClass.FullName;
+            _cache[key] = messageType;
         }
 
         protected Type FindMessage(char identifier, Type baseClass)
         {
             Type t;
 
-            string type = identifier + "_" + baseClass.FullName;
+            string key = identifier + "_" + baseClass.FullName;
 
             CacheRequests++;
-            if (!_cache.TryGetValue(type, out t))
+            if (!_cache.TryGetValue(key, out t))
             {
                 // Only the first matching type found is used and cached. A miss is not cached, so
                 // it rescans the assemblies every time.
@@ -48,23 +48,23 @@ namespace FennoLia
                     {
                         types = ex.Types;
                     }
-                    foreach (Type type2 in types)
+                    foreach (Type type in types)
                     {
-                        if (type2 == null)
+                        if (type == null)
                         {
                             continue;
                         }
                         // Only the first FdmMessage attribute is checked; inherited attributes
                         // count too.
-                        object[] attributes = type2.GetCustomAttributes(typeof(FdmMessageAttribute), true);
+                        object[] attributes = type.GetCustomAttributes(typeof(FdmMessageAttribute), true);
 
                         if (attributes.Length > 0 && ((FdmMessageAttribute) attributes[0]).Identifier == identifier &&
-                            type2.IsSubclassOf(baseClass))
+                            type.IsSubclassOf(baseClass))
                         {
-                            t = type2;
+                            t = type;
                             // This uses Add rather than the indexer, so a key registered
                             // concurrently by another thread makes this call throw.
-                            _cache.Add(type, t);
+                            _cache.Add(key, t);
                             return t;
                         }
                     }

@@ -15,7 +15,7 @@ namespace FennoLia
         private const int InterCharacterTimeout = 30;
         private const int AckTimeout = 300;
         private const int ResponseTimeout = 750;
-        private const int MaxRetires = 3;
+        private const int MaxRetries = 3;
 
         private ISerialPort _port;
 
@@ -95,9 +95,9 @@ namespace FennoLia
             FdmSerializer serializer = new FdmSerializer();
 
             int i;
-            // Runs MaxRetires + 1 attempts (0..3); the retry counter is written into the message,
+            // Runs MaxRetries + 1 attempts (0..3); the retry counter is written into the message,
             // so it is serialized again on each pass.
-            for (i = 0; i <= MaxRetires; i++)
+            for (i = 0; i <= MaxRetries; i++)
             {
                 message.RetryCounter = i; // MSGCTR value
 
@@ -148,9 +148,9 @@ namespace FennoLia
                 }
             }
 
-            // The loop counter only passes MaxRetires when no attempt received an ACK, because ACK
+            // The loop counter only passes MaxRetries when no attempt received an ACK, because ACK
             // leaves the loop with a break.
-            if (i > MaxRetires)
+            if (i > MaxRetries)
             {
                 Log.Debug("Send message MaxRetries exceeded");
                 FdmIOException ioe = new FdmIOException();
@@ -163,9 +163,9 @@ namespace FennoLia
             // -> for that reason, we jump in the next loop at 1
 
             byte[] msg;
-            // Allows MaxRetires read attempts (1..3), and each failed attempt sends a NACK to ask
+            // Allows MaxRetries read attempts (1..3), and each failed attempt sends a NACK to ask
             // for the response again.
-            for (i = 1; i <= MaxRetires; i++)
+            for (i = 1; i <= MaxRetries; i++)
             {
                 var ms = new MemoryStream();
 
@@ -240,7 +240,7 @@ namespace FennoLia
                 {
                     // The response is only acknowledged after it deserializes, so a malformed
                     // frame is sent again by the device.
-                    FdmResponse response = serializer.DeserializeResponse(ms.ToArray());
+                    FdmResponse response = serializer.DeserializeResponse(msg);
                     Log.Debug("Deserialized response '" + response.Identifier + "', sending ACK");
                     WriteControlCharacter(ControlCharacters.ACK);
                     return response;
@@ -253,7 +253,7 @@ namespace FennoLia
                 }
             }
 
-            FdmIOException noResponseEx = new FdmIOException("No valid response received within " + MaxRetires + " tries");
+            FdmIOException noResponseEx = new FdmIOException("No valid response received within " + MaxRetries + " tries");
             noResponseEx.ResultCode = FdmResultCode.RC_E_COMM_ERROR;
             throw noResponseEx;
         }
