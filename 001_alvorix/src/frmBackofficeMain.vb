@@ -3,7 +3,7 @@ Imports System.Text
 Imports Dalbelix
 
 Public Class frmBackofficeMain
-  Private Sub ToolStripButton1_Click(sender As System.Object, e As System.EventArgs) Handles btOpen.Click
+  Private Sub btOpen_Click(sender As System.Object, e As System.EventArgs) Handles btOpen.Click
     Dim ofd As New OpenFileDialog
     ofd.Filter = "Cassys R startup|*.txt"
     If ofd.ShowDialog(Me) = DialogResult.OK Then
@@ -157,7 +157,7 @@ Public Class frmBackofficeMain
     Me.Close()
   End Sub
 
-  Private Sub ToolStripButton1_Click_1(sender As System.Object, e As System.EventArgs) Handles btSetupProducts.Click
+  Private Sub btSetupProducts_Click(sender As System.Object, e As System.EventArgs) Handles btSetupProducts.Click
     If connectdata.Length > 0 Then
       Dim f As New Main
       f.DoSetLEG()
@@ -168,7 +168,7 @@ Public Class frmBackofficeMain
 
   End Sub
 
-  Private Sub ToolStripButton1_Click_2(sender As System.Object, e As System.EventArgs) Handles btUsers.Click
+  Private Sub btUsers_Click(sender As System.Object, e As System.EventArgs) Handles btUsers.Click
     If connectdata.Length > 0 Then
       Dim f As New Main
       f.DoSetLEG()
@@ -192,7 +192,7 @@ Public Class frmBackofficeMain
     f.Show()
   End Sub
 
-  Private Sub ToolStripButton1_Click_3(sender As System.Object, e As System.EventArgs) Handles btchangePayment.Click
+  Private Sub btchangePayment_Click(sender As System.Object, e As System.EventArgs) Handles btchangePayment.Click
     If connectdata.Length > 0 Then
       Dim f As New frmSelectZ
       f.ShowDialog()
@@ -208,6 +208,6 @@ Public Class frmBackofficeMain
 
   End Sub
 
-  Private Sub ToolStripButton1_Click_4(sender As System.Object, e As System.EventArgs) Handles ToolStripButton1.Click
+  Private Sub ToolStripButton1_Click(sender As System.Object, e As System.EventArgs) Handles ToolStripButton1.Click
   End Sub
 End Class

@@ -15,11 +15,9 @@ Public Class frmFinances
         GetUsers()
         blnLoad = False
 
-        Dim oStyle As C1.Win.C1FlexGrid.CellStyle
-
-        oStyle = vsf.Styles.Add("cDifference")
+        vsf.Styles.Add("cDifference")
         vsf.Styles("cDifference").BackColor = Color.Red
-        oStyle = vsf.Styles.Add("cDifferencePositief")
+        vsf.Styles.Add("cDifferencePositief")
         vsf.Styles("cDifferencePositief").BackColor = Color.Green
 
     End Sub
@@ -71,7 +69,6 @@ Public Class frmFinances
 
 
             Dim PayMethods As New List(Of String)
-            Dim liUsers As New List(Of lstItem)
 
             Dim myconn As New MySqlConnection(connectdata)
 
@@ -118,7 +115,7 @@ Public Class frmFinances
                 ' Each payment method adds three adjacent columns: register total (read-only),
                 ' counted (editable) and difference (read-only). Row 0 repeats the method name so
                 ' the merged header spans all three.
-                For Each methdode As String In PayMethods
+                For Each methode As String In PayMethods
                     vsf.Cols.Count += 3
                     col = vsf.Cols.Count - 3
                     col2 = vsf.Cols.Count - 2
@@ -126,9 +123,9 @@ Public Class frmFinances
                     vsf.Cols(col).Width = 60
                     vsf.Cols(col2).Width = 60
                     vsf.Cols(col3).Width = 60
-                    vsf.Item(0, col) = methdode
-                    vsf.Item(0, col2) = methdode
-                    vsf.Item(0, col3) = methdode
+                    vsf.Item(0, col) = methode
+                    vsf.Item(0, col2) = methode
+                    vsf.Item(0, col3) = methode
 
                     vsf.Item(1, col) = "Tortaria R"
                     vsf.Item(1, col2) = "Reëel"
@@ -164,7 +161,7 @@ Public Class frmFinances
                         strsql = "Select ( select sum(fldamount)  from tblticketpay where fldticketid in (select fldticketid from tblticket where fldz = " & lngz & " and flduserid = " & ouser.GetID & ") and fldpaymethod = @method) as tortaria ,( select fldamount from tblfinance where fldz = " & lngz & " and flduserid = " & ouser.GetID & " and fldmethod = @method) as input;"
                         cmd.CommandText = strsql
                         cmd.Parameters.Clear()
-                        cmd.Parameters.AddWithValue("@method", methdode)
+                        cmd.Parameters.AddWithValue("@method", methode)
                         rs = cmd.ExecuteReader
                         If rs.Read Then
                             If Not IsDBNull(rs("tortaria")) Then dcassys = rs("tortaria")

@@ -50,9 +50,8 @@ Public Class frmPriceChange
                     Dim sProduct As New lstItem(sqlrd("fldproductid"), sqlrd("flddescription"), "")
 
 
-                    Dim i As Integer = 0
                     vsProducts.Rows.Count += 1
-                    i = vsProducts.Rows.Count - 1
+                    Dim i As Integer = vsProducts.Rows.Count - 1
                     vsProducts(i, "group") = sGroup
                     vsProducts(i, "product") = sProduct
                     vsProducts(i, "price1") = sqlrd("fldprice1")

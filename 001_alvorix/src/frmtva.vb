@@ -6,7 +6,7 @@ Public Class frmtva
     End Sub
 
     Private Sub btPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btPrint.Click
-        backofficemodule.PrintFlex(vsTVA, Me, 0, True, CStr(GetTitle("BTW")), False)
+        backofficemodule.PrintFlex(vsTVA, Me, C1.Win.C1FlexGrid.PrintGridFlags.None, True, CStr(GetTitle("BTW")), False)
     End Sub
     ''' <summary>
     ''' Bouw titel voor print / export to excel.
@@ -16,14 +16,14 @@ Public Class frmtva
     ''' <remarks></remarks>
     Private Function GetTitle(ByVal description As String)
         ' Both range boxes need a selection here.
-        Dim l As backofficelibrary.lstItem = CType(Me.cbfromz.SelectedItem, backofficelibrary.lstItem)
-        Dim d1 As backofficelibrary.lstItem = CType(Me.cbtoz.SelectedItem, backofficelibrary.lstItem)
-        Dim d2 As String = description & " ==> " & l.GetDescription
+        Dim from As backofficelibrary.lstItem = CType(Me.cbfromz.SelectedItem, backofficelibrary.lstItem)
+        Dim tot As backofficelibrary.lstItem = CType(Me.cbtoz.SelectedItem, backofficelibrary.lstItem)
+        Dim title As String = description & " ==> " & from.GetDescription
 
         ' The end of the range is shown only when it differs from the start.
-        If l.GetID <> d1.GetID Then d2 &= " <-> " & d1.GetDescription
-        d2 += "   (" & cbTerminal.SelectedItem & ")"
-        Return d2
+        If from.GetID <> tot.GetID Then title &= " <-> " & tot.GetDescription
+        title += "   (" & cbTerminal.SelectedItem & ")"
+        Return title
     End Function
     Private Sub btExcel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btExcel.Click
         backofficemodule.SaveExcel(vsTVA, CStr(GetTitle("BTW")), "book1")

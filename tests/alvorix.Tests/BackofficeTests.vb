@@ -1,4 +1,4 @@
-''' <summary>A1-A13: the back office's start, reports, screens and the register screens it opens.</summary>
+''' <summary>The back office's start, reports, screens and the register screens it opens.</summary>
 Public Class BackofficeTests
 
     Private Shared Function Grid(flex As C1.Win.C1FlexGrid.C1FlexGrid) As List(Of String)
