@@ -32,7 +32,6 @@ Partial Public Class Main
             Dim Mycommand As MySqlCommand
             Dim lfrom As String
             Dim lto As String
-            Dim licklot As String = ""
             ' The header title depends only on lz: text 73 for the open period, 74 for a closed Z.
             If lUserid = 0 Then
                 If lz = 0 Then

@@ -48,7 +48,7 @@ Partial Public Class Main
             Catch
             End Try
         Next
-        bl.Close()
+        fdm.Close()
         RegisterError(My.Computer.Name + " => Program stop", "", False)
         Me.Close()
     End Sub
@@ -413,16 +413,16 @@ Partial Public Class Main
             Dim rates = vat.Keys.Take(4).ToList()
             Dim vatRate As Func(Of Integer, Single) = Function(i) If(i < rates.Count, rates(i), 0)
             Dim vatBase As Func(Of Integer, Single) = Function(i) If(i < rates.Count, vat(rates(i)) / (1 + rates(i) / 100.0), 0)
-            SyncLock bl
-                If Not bl.IsOpen Then bl.Open(Settings(24))
-                Dim result = bl.HashAndSign(Format(Now, "yyyyMMdd"), Format(Now, "HHmmss"), CStr(userid), Strings.Left("BCYS001" & Settings(80), 14), ticketid, If(training = "1", "T", "N") & If(total < 0, "R", "S"),
+            SyncLock fdm
+                If Not fdm.IsOpen Then fdm.Open(Settings(24))
+                Dim result = fdm.HashAndSign(Format(Now, "yyyyMMdd"), Format(Now, "HHmmss"), CStr(userid), Strings.Left("BCYS001" & Settings(80), 14), ticketid, If(training = "1", "T", "N") & If(total < 0, "R", "S"),
                     total, vatRate(0), vatBase(0), vatRate(1), vatBase(1), vatRate(2), vatBase(2), vatRate(3), vatBase(3), hash_generator(lines).ToUpper())
                 If result <= FennoLia.FdmResultCode.RC_WARNING Then
-                    Addlines(GetLG(46, False) & bl.VscEventTicketCounter & "/" & bl.VscTotalTicketCounter & " " & bl.VscEventLabel, lines, journal)
-                    Addlines(GetLG(47, False) & bl.HashAndSignDate & " " & bl.HashAndSignTime, lines, journal)
+                    Addlines(GetLG(46, False) & fdm.VscEventTicketCounter & "/" & fdm.VscTotalTicketCounter & " " & fdm.VscEventLabel, lines, journal)
+                    Addlines(GetLG(47, False) & fdm.HashAndSignDate & " " & fdm.HashAndSignTime, lines, journal)
                     Addlines(GetLG(48, False), lines, journal)
-                    Addlines(bl.VscTicketSignature, lines, journal)
-                    Addlines(GetLG(49, False) & bl.CcProductionNumber & " / " & bl.VscIdentificationNumber, lines, journal)
+                    Addlines(fdm.VscTicketSignature, lines, journal)
+                    Addlines(GetLG(49, False) & fdm.CcProductionNumber & " / " & fdm.VscIdentificationNumber, lines, journal)
                     Addlines(GetLG(50, False) & "BCYS001" & Settings(80), lines, journal)
                 Else
                     AddError(GetLG(2, False) & " " & result.ToString())

@@ -88,7 +88,7 @@ Partial Public Class Main
     Dim currentbarcode As String = ""
 
     Dim lastStatus As Byte = &HFE
-    Dim bl As New FennoLia.CalnoTro
+    Dim fdm As New FennoLia.CalnoTro
 
     ''' <summary>
     ''' The unprefixed and BC_ sets each hold their own thread, sync object, flag and delegate, so

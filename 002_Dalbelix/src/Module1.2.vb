@@ -39,28 +39,28 @@ Partial Module Module1
     ''' Codes 0 to 8 map to a letter followed by a space. Lower-case "d" and "a" (7, 8) are distinct
     ''' from upper-case "D" and "A" (1, 2).
     ''' </summary>
-    Function GEtTypeSign(ltype As Integer) As String
+    Function GetTypeSign(ltype As Integer) As String
         Select Case ltype
             Case 0
-                GEtTypeSign = "O "
+                GetTypeSign = "O "
             Case 1
-                GEtTypeSign = "D "
+                GetTypeSign = "D "
             Case 2
-                GEtTypeSign = "A "
+                GetTypeSign = "A "
             Case 3
-                GEtTypeSign = "M "
+                GetTypeSign = "M "
             Case 4
-                GEtTypeSign = "V "
+                GetTypeSign = "V "
             Case 5
-                GEtTypeSign = "H "
+                GetTypeSign = "H "
             Case 6
-                GEtTypeSign = "N "
+                GetTypeSign = "N "
             Case 7
-                GEtTypeSign = "d "
+                GetTypeSign = "d "
             Case 8
-                GEtTypeSign = "a "
+                GetTypeSign = "a "
             Case Else
-                GEtTypeSign = "O"
+                GetTypeSign = "O"
         End Select
     End Function
 

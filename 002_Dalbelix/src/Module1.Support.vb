@@ -21,8 +21,8 @@ Partial Module Module1
 
     ''' <summary>Plain connection string of the register's database.</summary>
     Public Connectdata As String = ""
-    ''' <summary>True when the connection file was found beside the program (stand-alone journal).</summary>
-    Public J As Boolean
+    ''' <summary>True when the connection comes from startup.txt rather than from the path in lan.txt.</summary>
+    Public LocalStartupFile As Boolean
     Public EJournalFolder As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ejournal")
     Public ValidLicense() As String
     Public TerminalIdentification As String = ""

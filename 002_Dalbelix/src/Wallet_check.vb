@@ -47,7 +47,6 @@ Public Class Wallet_check
         Try
             connection.Open()
             command = New MySqlCommand(query, connection)
-            command.CommandText = query
             For Each parameter As MySqlParameter In parameters
                 command.Parameters.Add(parameter)
             Next

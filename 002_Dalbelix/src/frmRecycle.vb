@@ -7,7 +7,7 @@ Public Class frmRecycle
         End If
     End Sub
     Sub GetTicketToRecycle()
-        Dim thGetTickettorecycle As New MySql.Data.MySqlClient.MySqlConnection(connectdata)
+        Dim dbconn As New MySql.Data.MySqlClient.MySqlConnection(connectdata)
         Try
             Dim mysqlcommand As MySql.Data.MySqlClient.MySqlCommand
             Dim mysqlresult As MySql.Data.MySqlClient.MySqlDataReader
@@ -17,11 +17,11 @@ Public Class frmRecycle
             ' append to them.
             vsRecycle.Rows.Count = 1
 
-            thGetTickettorecycle.Open()
+            dbconn.Open()
             ' The newest ten of this user's tickets. The subquery yields one payment method per
             ' ticket, even when several payment rows exist, or null when none exist.
             strsql = "select fldticketid,fldtotal,(select fldpaymethod from tblticketpay where tblticket.fldticketid = tblticketpay.fldticketid limit 1) as paymethod  from tblticket where fldtotal <> 0 and flduserid = @userid and fldz = 0 order by tblticket.fldticketid desc limit 10;"
-            mysqlcommand = New MySql.Data.MySqlClient.MySqlCommand(strsql, thGetTickettorecycle)
+            mysqlcommand = New MySql.Data.MySqlClient.MySqlCommand(strsql, dbconn)
             mysqlcommand.Parameters.AddWithValue("@userid", Main.currentuserid)
             mysqlresult = mysqlcommand.ExecuteReader
             While mysqlresult.Read
@@ -37,8 +37,8 @@ Public Class frmRecycle
         Catch ex As Exception
             RegisterError(ex.Message, System.Reflection.MethodInfo.GetCurrentMethod.Name, False)
         Finally
-            If thGetTickettorecycle.State <> ConnectionState.Closed Then
-                thGetTickettorecycle.Close()
+            If dbconn.State <> ConnectionState.Closed Then
+                dbconn.Close()
             End If
         End Try
     End Sub

@@ -3,7 +3,7 @@ Imports MySql.Data.MySqlClient
 Partial Public Class frmsales
     Inherits System.Windows.Forms.Form
 
-    Private Sub txtMessage_click(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btMessage.MouseClick
+    Private Sub btMessage_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btMessage.MouseClick
         Try
             frmMessages.registration = btOverviewTableName.Text
             frmMessages.ShowDialog()
@@ -190,7 +190,7 @@ Partial Public Class frmsales
                         productdescription = productdescription & vbCrLf & "    " & description
                     End If
                     vsSales.Item(vsSales.Row, "flddescription") = productdescription
-                    vsSales.Item(vsSales.Row, 0) = GEtTypeSign(vsSales.Item(vsSales.Row, "fldtypeproduct"))
+                    vsSales.Item(vsSales.Row, 0) = GetTypeSign(vsSales.Item(vsSales.Row, "fldtypeproduct"))
 
                     lstsales.Add(New Library.Ticketline(vsSales.Item(vsSales.Row, "fldproductid"), vsSales.Item(vsSales.Row, "fldqty"), vsSales.Item(vsSales.Row, "fldprice"), vsSales.Item(vsSales.Row, "flddescription"), vsSales.Item(vsSales.Row, "fldcomments"), vsSales.Item(vsSales.Row, "fldtva"), vsSales.Item(vsSales.Row, "fldtypeproduct"), 0))
                     btAccept.Text = lstsales.Count
@@ -234,14 +234,14 @@ Partial Public Class frmsales
                 Dim Query = "select sum(fldqty*fldprice)as total from tblstaff where fldz = 0 and flduserid = @userid;"
                 Dim Command As New MySqlCommand(Query, Connect)
                 Command.Parameters.AddWithValue("@userid", Main.currentuserid)
-                Dim [lib] As MySqlDataReader
-                [lib] = Command.ExecuteReader
-                If [lib].Read Then
-                    If Not IsDBNull([lib].Item("total")) Then
-                        stafftotal = [lib].Item("total")
+                Dim reader As MySqlDataReader
+                reader = Command.ExecuteReader
+                If reader.Read Then
+                    If Not IsDBNull(reader.Item("total")) Then
+                        stafftotal = reader.Item("total")
                     End If
                 End If
-                [lib].Close()
+                reader.Close()
             Catch ex As Exception
                 RegisterError(ex.Message, System.Reflection.MethodInfo.GetCurrentMethod.Name, False)
             Finally
@@ -272,7 +272,7 @@ Partial Public Class frmsales
                     Connect.Open()
                     Dim Query As String
                     Dim Command As MySqlCommand
-                    Dim [lib] As MySqlDataReader
+                    Dim reader As MySqlDataReader
 
                     ' Ordering by fldindex keeps the original line order in both passes.
                     Query = "select fldproductid,fldqty,fldprice,fldtva,fldcomments from tblticketdetail where fldticketid = @ticketid order by fldindex asc;"
@@ -281,22 +281,22 @@ Partial Public Class frmsales
                     ' The ticket lines are read twice. The first pass adds them with negated
                     ' quantities and Accept(True) books that reversal. The second pass loads the
                     ' original lines again so they can be rung up anew.
-                    [lib] = Command.ExecuteReader
-                    While [lib].Read
-                        Addproduct([lib].Item("fldproductid"), 0, 0, 0, [lib].Item("fldqty") * -1, [lib].Item("fldprice"), [lib].Item("fldtva"), [lib].Item("fldcomments"))
+                    reader = Command.ExecuteReader
+                    While reader.Read
+                        Addproduct(reader.Item("fldproductid"), 0, 0, 0, reader.Item("fldqty") * -1, reader.Item("fldprice"), reader.Item("fldtva"), reader.Item("fldcomments"))
                     End While
                     ' Only one reader can be open per connection, so it is closed before the
                     ' command is executed again.
-                    [lib].Close()
+                    reader.Close()
 
                     Call Accept(True)
 
                     Command.CommandText = Query
-                    [lib] = Command.ExecuteReader
-                    While [lib].Read
-                        Addproduct([lib].Item("fldproductid"), 0, 0, 0, [lib].Item("fldqty"), [lib].Item("fldprice"), [lib].Item("fldtva"), [lib].Item("fldcomments"))
+                    reader = Command.ExecuteReader
+                    While reader.Read
+                        Addproduct(reader.Item("fldproductid"), 0, 0, 0, reader.Item("fldqty"), reader.Item("fldprice"), reader.Item("fldtva"), reader.Item("fldcomments"))
                     End While
-                    [lib].Close()
+                    reader.Close()
                     btDeleteBasket.Enabled = False
 
                 Catch ex As Exception

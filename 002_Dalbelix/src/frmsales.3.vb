@@ -85,7 +85,7 @@ Partial Public Class frmsales
                     vsSales(Ttype, "fldcomments") = comment
                     vsSales(Ttype, "fldtva") = objFrmDiverse.cbtva.Text
                     vsSales(Ttype, "fldtypeproduct") = myType
-                    vsSales(Ttype, 0) = GEtTypeSign(myType)
+                    vsSales(Ttype, 0) = GetTypeSign(myType)
 
                     vsSales(Ttype, "sort") = sort
 

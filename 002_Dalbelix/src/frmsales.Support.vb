@@ -103,7 +103,7 @@ Partial Public Class frmsales
         If lstRecoverSales.Exists(Function(r) r.getUserID = Main.currentuserid) Or vsRecoverSales.Exists(Function(r) r.getUserID = Main.currentuserid) Then
             RecoverSales()
             For r = 1 To vsSales.Rows.Count - 1
-                vsSales(r, 0) = GEtTypeSign(vsSales(r, "fldtypeproduct"))
+                vsSales(r, 0) = GetTypeSign(vsSales(r, "fldtypeproduct"))
             Next
             If Settings(152) <> "1" Then vsSales.Sort(C1.Win.C1FlexGrid.SortFlags.Ascending, 9)
             vsSales.AutoSizeRows()
@@ -111,7 +111,7 @@ Partial Public Class frmsales
             btAccept.Text = lstsales.Count
         End If
         If Settings(20) = "1" Then ChooseGroup()
-        barcodememe = ""
+        barcodeBuffer = ""
         txtQTY.Text = "1"
         bttablstop.Focus()
     End Sub
@@ -143,10 +143,10 @@ Partial Public Class frmsales
         If HIDCancel(e.KeyChar) Then
             AbortSales()
         ElseIf e.KeyChar = vbCr Then
-            If barcodememe <> "" Then AddBarcode(barcodememe)
-            barcodememe = ""
+            If barcodeBuffer <> "" Then AddBarcode(barcodeBuffer)
+            barcodeBuffer = ""
         Else
-            barcodememe = barcodememe & e.KeyChar
+            barcodeBuffer = barcodeBuffer & e.KeyChar
         End If
     End Sub
 
@@ -251,7 +251,7 @@ Partial Public Class frmsales
             vsSales(row, "fldcomments") = comments
             vsSales(row, "fldtva") = tva
             vsSales(row, "fldtypeproduct") = type
-            vsSales(row, 0) = GEtTypeSign(type)
+            vsSales(row, 0) = GetTypeSign(type)
             vsSales(row, "sort") = sort
         Else
             vsSales(row, "fldqty") = CDec(vsSales(row, "fldqty")) + qty

@@ -157,7 +157,7 @@ Partial Public Class frmsales
     ''' This starts as an empty string rather than Nothing, so string operations on it do not need a
     ''' null check.
     ''' </summary>
-    Private barcodememe As String = ""
+    Private barcodeBuffer As String = ""
 
     ''' <summary>
     ''' InitializeComponent creates every control, so the WithEvents fields stay Nothing until it

@@ -15,7 +15,7 @@ Partial Public Class Main
    ''' </summary>
    Private Sub Main_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
       ' Guards the single retry from the lan.txt path back to the startup.txt lookup.
-      Dim blector As Boolean = False
+      Dim fromLanFile As Boolean = False
 
       Me.Width = 1024
       Me.Height = 768
@@ -30,8 +30,8 @@ Partial Public Class Main
          ' lan.txt does not hold the connection string. It holds the path of the file that does.
          Dim fname = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\lan.txt" 'file verborgen achter lan.txt
          If My.Computer.FileSystem.FileExists(fname) = False Then
-blector:
-            J = True
+startupLookup:
+            LocalStartupFile = True
             ' The application directory is searched before MyDocuments.
             fname = My.Application.Info.DirectoryPath & "\startup.txt"
             If My.Computer.FileSystem.FileExists(fname) = False Then fname = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\startup.txt"
@@ -52,10 +52,10 @@ blector:
                fname = Decrypt(tekst)
             End If
 
-            J = False
-            ' blector marks that the path came from lan.txt. If that file turns out to be missing
-            ' further down, the code can go back once to the startup.txt lookup.
-            blector = True
+            LocalStartupFile = False
+            ' fromLanFile marks that the path came from lan.txt. If that file turns out to be
+            ' missing further down, the code can go back once to the startup.txt lookup.
+            fromLanFile = True
          End If
 
 
@@ -78,11 +78,11 @@ blector:
 
             End Try
          Else
-            ' blector is cleared before the jump, so the lookup is retried at most once. A second
-            ' miss opens the installation dialog.
-            If blector Then
-               blector = False
-               GoTo blector
+            ' fromLanFile is cleared before the jump, so the lookup is retried at most once. A
+            ' second miss opens the installation dialog.
+            If fromLanFile Then
+               fromLanFile = False
+               GoTo startupLookup
             End If
             frmInstallation.ShowDialog() 'bestand niet aanwezig, dit is reden initialisatie
          End If

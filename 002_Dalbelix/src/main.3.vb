@@ -513,9 +513,9 @@ Partial Public Class Main
             RegisterError(ex.Message, Reflection.MethodBase.GetCurrentMethod.Name, True)
         Finally
         End Try
-        ' The journal is written only for a stored Z, only when J is set, and only if Z-<n>.txt
-        ' already exists in EJournalFolder. This method never creates that file.
-        If lZ > 0 And J Then
+        ' The journal is written only for a stored Z, only when LocalStartupFile is set, and only if
+        ' Z-<n>.txt already exists in EJournalFolder. This method never creates that file.
+        If lZ > 0 And LocalStartupFile Then
 
             Dim lfilename As String
             lfilename = EJournalFolder & "\" & "Z-" & lZ & ".txt"

@@ -1,4 +1,4 @@
-''' <summary>D4-D6 and the barcode reader: selling, parking, barcodes, diverse, options, recycle, order handling.</summary>
+''' <summary>The sales screen: selling, parking, barcodes, diverse, options, recycle, order handling.</summary>
 <Collection("register")>
 Public Class SalesTests
 

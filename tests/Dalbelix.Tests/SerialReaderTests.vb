@@ -1,7 +1,7 @@
 Imports System.Diagnostics
 Imports System.Threading
 
-''' <summary>D12: the key reader and the barcode reader on serial ports (pty pairs from socat).</summary>
+''' <summary>The key reader and the barcode reader on serial ports (pty pairs from socat).</summary>
 <Collection("register")>
 Public Class SerialReaderTests
 

@@ -1,7 +1,7 @@
 Imports System.Diagnostics
 Imports MySql.Data.MySqlClient
 
-''' <summary>D9: the settings screen (load, save, devices, mail, Cassys sync, journal, Presys).</summary>
+''' <summary>The settings screen (load, save, devices, mail, Cassys sync, journal, Presys).</summary>
 <Collection("register")>
 Public Class SetupTests
 

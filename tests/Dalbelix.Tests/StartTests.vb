@@ -1,6 +1,6 @@
 Imports MySql.Data.MySqlClient
 
-''' <summary>D1-D3, D7, D8 and the key reader: the register's start, login, order server and reports.</summary>
+''' <summary>The register's start, installation, login (also by the key reader), order server and reports.</summary>
 <Collection("register")>
 Public Class StartTests
 

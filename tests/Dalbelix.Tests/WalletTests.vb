@@ -1,4 +1,4 @@
-''' <summary>D11: counting the drawer, for all cashiers (Financieel) and for the logged-in one (X).</summary>
+''' <summary>Counting the drawer, for all cashiers (Financieel) and for the logged-in one (X).</summary>
 <Collection("register")>
 Public Class WalletTests
 
