@@ -1,5 +1,5 @@
 -- Base schema of the cash register database: the state before the upgrade chain of
--- main.2.vb (tblsettings fldid 66, version 1). The program upgrades it to version 37 on its
+-- Main.Start.vb (tblsettings fldid 66, version 1). The program upgrades it to version 37 on its
 -- first start, so columns, tables and keys that the chain adds are absent here.
 
 SET NAMES utf8mb4;
@@ -82,7 +82,7 @@ CREATE TABLE `tblorderdetail` (
 CREATE TABLE `tblusers` (
   `flduserid`       int(11) NOT NULL AUTO_INCREMENT,
   `fldusername`     varchar(64) NOT NULL DEFAULT '',
-  `fldsocialnumber` varchar(32) NOT NULL DEFAULT '' COMMENT 'CStr() in Main.4.vb:269 fails on NULL',
+  `fldsocialnumber` varchar(32) NOT NULL DEFAULT '' COMMENT 'CStr() in PrintUser fails on NULL',
   `flddeleted`      char(1) NOT NULL DEFAULT '0',
   `fldfinancial`    char(1) NOT NULL DEFAULT '0',
   `fldfullname`     varchar(128) NOT NULL DEFAULT '',
@@ -93,7 +93,7 @@ CREATE TABLE `tblusers` (
 ) ENGINE=MyISAM DEFAULT CHARSET=utf8mb4;
 
 CREATE TABLE `tblpaymethods` (
-  `fldid`        int(11) NOT NULL COMMENT 'REPLACE INTO with fixed ids 20/21 (main.2.vb:209,253) needs this key',
+  `fldid`        int(11) NOT NULL COMMENT 'REPLACE INTO with fixed ids 20/21 (Main_Load) needs this key',
   `fldpaymethod` varchar(32) NOT NULL DEFAULT '',
   `fldused`      char(1) NOT NULL DEFAULT '0',
   `fldpicture`   mediumblob NULL,
@@ -207,7 +207,7 @@ CREATE TABLE `tblsalesgroups` (
   `fldfgc`           int(11) NOT NULL DEFAULT 0,
   `fldbgc`           int(11) NOT NULL DEFAULT 0,
   -- chain adds: fldsync (v26), fldpicversion (v33)
-  PRIMARY KEY (`fldsalesgroupid`) COMMENT 'needed by INSERT .. ON DUPLICATE KEY UPDATE (Module1.2.vb:139)'
+  PRIMARY KEY (`fldsalesgroupid`) COMMENT 'needed by INSERT .. ON DUPLICATE KEY UPDATE (SyncCassysProducts)'
 ) ENGINE=MyISAM DEFAULT CHARSET=utf8mb4;
 
 -- ---------------------------------------------------------------- tables only the chain touches
